@@ -1,0 +1,60 @@
+Partial Class MelneraForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGraphiView As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFile As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
+    Public WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+    Public WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents tsmnuOpen As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSet As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents tsmKN As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents tsmKg As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pnlMain As System.Windows.Forms.Panel
+    Friend WithEvents BodySpecBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents Material As SlopeAnaly.Material
+    Friend WithEvents LevelsBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents pnlMaterial As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Public WithEvents btnMatSpecNext As System.Windows.Forms.Button
+    Friend WithEvents MaterialsBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents MaterialsDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents pnlInitialValues As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Public WithEvents txtNI As System.Windows.Forms.TextBox
+    Public WithEvents txtEC As System.Windows.Forms.TextBox
+    Public WithEvents Command1 As System.Windows.Forms.Button
+    Public WithEvents _Label1_8 As System.Windows.Forms.Label
+    Public WithEvents txtLI As System.Windows.Forms.TextBox
+    Public WithEvents _Label1_1 As System.Windows.Forms.Label
+    Public WithEvents txtLMY As System.Windows.Forms.TextBox
+    Public WithEvents _Label1_2 As System.Windows.Forms.Label
+    Public WithEvents txtLMX As System.Windows.Forms.TextBox
+    Public WithEvents _Label1_3 As System.Windows.Forms.Label
+    Public WithEvents txtSW As System.Windows.Forms.TextBox
+    Protected Friend WithEvents txtIR As System.Windows.Forms.TextBox
+    Public WithEvents _Label1_7 As System.Windows.Forms.Label
+    Public WithEvents txtRI As System.Windows.Forms.TextBox
+    Public WithEvents _Label1_6 As System.Windows.Forms.Label
+    Public WithEvents _Label1_4 As System.Windows.Forms.Label
+    Public WithEvents _Label1_5 As System.Windows.Forms.Label
+    Friend WithEvents pnlAnalyzer As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkAutoRun As System.Windows.Forms.CheckBox
+    Public WithEvents btnAnalyze As System.Windows.Forms.Button
+    Friend WithEvents rbSteadySeepageEQ As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSteadySeepageNormal As System.Windows.Forms.RadioButton
+    Friend WithEvents rbDrawDownEQ As System.Windows.Forms.RadioButton
+    Friend WithEvents rbDrawDownNormal As System.Windows.Forms.RadioButton
+    Friend WithEvents pnlBodySpec As System.Windows.Forms.GroupBox
+    Friend WithEvents btnBodySpecNext As System.Windows.Forms.Button
+End Class
