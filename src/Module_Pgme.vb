@@ -107,8 +107,8 @@ Partial Module Module_Pgme
     Dim LocusPoint As AcadPoint
     Dim CentreToSlipSurface_Line As AcadLine
     Dim piezoCheckLine As AcadLine
-    Dim PiezoLine As AcadObject
-    Dim MDDL_TWLLine As AcadObject
+    Dim PiezoLine As AcadLWPolyline
+    Dim MDDL_TWLLine As AcadLWPolyline
     Dim BuoyancyHalf As Boolean
     Dim BuoyancyFull As Boolean
     Dim HatchObj As AcadHatch
@@ -142,6 +142,7 @@ Partial Module Module_Pgme
     Public isSaved As Boolean = False
 
     Public Sub main()
+        Application.Run(MelneraForm)
     End Sub
     Public Sub SetUnits(ByRef x As Object)
         If MelneraForm.tsmKg.Checked Then
