@@ -150,7 +150,7 @@ Partial Friend Class MelneraForm
                         DI.Create()
                     End If
 
-                    Drawingname = path.Substring(path.LastIndexOf("\") + 1, path.Length - path.LastIndexOf("\") - 1)
+                    Drawingname = DI.Name
 
                     path = path & "\"
 

@@ -38,7 +38,7 @@ Friend Module AppDriver
                         Try
                             If steps(done)() Then done += 1
                         Catch ex As Exception
-                            failure = ex
+                            failure = New Exception("Step " & (done + 1) & " failed", ex)
                             done = steps.Length + 1
                         End Try
                     End Sub
@@ -49,7 +49,7 @@ Friend Module AppDriver
         ui.SetApartmentState(ApartmentState.STA)
         ui.Start()
         Dim ended As Boolean = ui.Join(TimeSpan.FromMinutes(4))
-        If failure IsNot Nothing Then Throw New Exception("Step " & done & " failed", failure)
+        If failure IsNot Nothing Then Throw failure
         Assert.True(ended, "The program did not end; it stopped at step " & done)
         Assert.Equal(steps.Length, done)
     End Sub
@@ -70,6 +70,11 @@ Friend Module AppDriver
     Friend Sub Click(ByVal f As Control, ByVal text As String)
         Dim b As Button = AllControls(f).OfType(Of Button).First(Function(x) x.Text.Replace("&", "") = text)
         f.BeginInvoke(New MethodInvoker(AddressOf b.PerformClick))
+    End Sub
+
+    ''' <summary>Presses the button, as a user does.</summary>
+    Friend Sub Press(ByVal b As Button)
+        b.BeginInvoke(New MethodInvoker(AddressOf b.PerformClick))
     End Sub
 
     Friend Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
@@ -107,7 +112,7 @@ Friend Module AppDriver
                End Function
     End Function
 
-    ''' <summary>Picks the folder in the folder dialog, as a user does in its tree, and presses OK.</summary>
+    ''' <summary>Picks the folder (under the home folder) in the folder dialog's tree and presses OK.</summary>
     Friend Function PickFolder(ByVal folder As String) As Func(Of Boolean)
         Return Function()
                    Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) AllControls(x).OfType(Of TreeView).Any())
@@ -148,7 +153,7 @@ Friend Module AppDriver
     End Function
 
     Friend Function NewFolder(ByVal name As String) As String
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "slopeanaly-" & Guid.NewGuid().ToString("N").Substring(0, 8), name)
+        Dim dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "slopeanaly-tests", Guid.NewGuid().ToString("N").Substring(0, 8), name)
         Directory.CreateDirectory(dir)
         Return dir
     End Function
