@@ -115,7 +115,7 @@ Partial Module Module_Pgme
 
 		Dim centri As Short
 
-		For i = 0 To CShort(UBound(BP1) / 3 - 3)
+		For i = 0 To CShort(UBound(BP1) / 3 - 2)
 			For j = 0 To CShort(UBound(BP1) / 3 - 2)
 				k = CShort(centri + 3)
 				' Only x is compared, but all three coordinates are swapped so each point stays

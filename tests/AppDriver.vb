@@ -14,11 +14,48 @@ Imports Autodesk.AutoCAD.Interop.Common
 Friend Module AppDriver
     Friend ReadOnly HideFile As String = (Environment.GetFolderPath(Environment.SpecialFolder.System) & "\aepols.asd").Replace("\"c, Path.DirectorySeparatorChar)
 
+    Private ReadOnly work As New System.Collections.Concurrent.BlockingCollection(Of Action)
+    Private uiThread As Thread
+
+    ''' <summary>
+    ''' Runs the action on the one thread that holds all the windows of the test run: Mono's
+    ''' Windows Forms posts a BackgroundWorker's completion to the first thread that made a window.
+    ''' </summary>
+    Friend Function OnUi(ByVal action As Action, Optional ByVal minutes As Integer = 4) As Boolean
+        SyncLock work
+            If uiThread Is Nothing Then
+                uiThread = New Thread(Sub()
+                                          For Each a As Action In work.GetConsumingEnumerable()
+                                              a()
+                                          Next
+                                      End Sub)
+                uiThread.IsBackground = True
+                uiThread.SetApartmentState(ApartmentState.STA)
+                uiThread.Start()
+            End If
+        End SyncLock
+        Dim finished As New ManualResetEventSlim()
+        Dim failure As Exception = Nothing
+        work.Add(Sub()
+                     Try
+                         action()
+                     Catch ex As Exception
+                         failure = ex
+                     End Try
+                     finished.Set()
+                 End Sub)
+        If Not finished.Wait(TimeSpan.FromMinutes(minutes)) Then Return False
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        Return True
+    End Function
+
     Friend Sub RunProgram(ByVal ParamArray steps() As Func(Of Boolean))
         File.Delete(HideFile)
+        isSaved = False
+        isInOpenMode = False
         Dim failure As Exception = Nothing
         Dim done As Integer = 0
-        Dim ui As New Thread(
+        Dim ended As Boolean = OnUi(
             Sub()
                 Dim timer As New Windows.Forms.Timer With {.Interval = 100}
                 Dim finished As Boolean = False
@@ -44,11 +81,9 @@ Friend Module AppDriver
                     End Sub
                 timer.Start()
                 Module_Pgme.main()
+                timer.Dispose()
+                SlopeAnaly.My.MyProject.Forms.MelneraForm = Nothing
             End Sub)
-        ui.IsBackground = True
-        ui.SetApartmentState(ApartmentState.STA)
-        ui.Start()
-        Dim ended As Boolean = ui.Join(TimeSpan.FromMinutes(4))
         If failure IsNot Nothing Then Throw failure
         Assert.True(ended, "The program did not end; it stopped at step " & done)
         Assert.Equal(steps.Length, done)
@@ -150,6 +185,35 @@ Friend Module AppDriver
         Dim list As List(Of T) = s.Cast(Of T).ToList()
         s.Delete()
         Return list
+    End Function
+
+    ''' <summary>Reads or sets a module-level variable of Module_Pgme, as the module's own routines do.</summary>
+    Friend Property ModuleValue(ByVal name As String) As Object
+        Get
+            Return GetType(Module_Pgme).GetField(name, BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        End Get
+        Set(ByVal value As Object)
+            GetType(Module_Pgme).GetField(name, BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(Nothing, value)
+        End Set
+    End Property
+
+    ''' <summary>A new, empty drawing of the stand-in, as the worker opens it, with the default data.</summary>
+    Friend Sub NewDrawing()
+        Acad_Appln = New AcadApplication
+        ThisDrawing1 = Acad_Appln.ActiveDocument
+        ModSpace1 = ThisDrawing1.ModelSpace
+        OnUi(Sub()
+                 Using f As New SlopeAnaly.MelneraForm()
+                     f.InitializeData()
+                 End Using
+             End Sub)
+    End Sub
+
+    Friend Function Area(ByVal p As AcadLWPolyline) As Double
+        Dim r As AcadRegion = Nothing
+        ConvertPolylineToRegion(p, r)
+        Area = r.Area
+        r.Delete()
     End Function
 
     Friend Function NewFolder(ByVal name As String) As String

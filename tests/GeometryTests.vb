@@ -1,30 +1,34 @@
-Imports Autodesk.AutoCAD.Interop
 Imports Autodesk.AutoCAD.Interop.Common
 
+''' <summary>The drawing routines of the modules on the default data of InitializeData.</summary>
 Public Class GeometryTests
-    Private Shared Sub NewDrawing()
-        Acad_Appln = New AcadApplication
-        ThisDrawing1 = Acad_Appln.ActiveDocument
-        ModSpace1 = ThisDrawing1.ModelSpace
-        Using f As New SlopeAnaly.MelneraForm()
-            f.InitializeData()
-        End Using
+    <Fact>
+    Public Sub DrawTrapeziumGivesTheDocumentedPointsAndHandWorkedAreas()
+        NewDrawing()
+        Dim pl As AcadLWPolyline = Nothing
+        DrawTrapezium(pl, 3, 2, 4, 0, 10, 8, 5, New Double() {0, 0, 0})
+        Assert.Equal(New Double() {0, -2, -2, -2, -8, -5, 11, -5, 2, -2}, CType(pl.Coordinates, Double()))
+        Assert.True(pl.Closed)
+        Dim areas As New List(Of Double)
+        For Each row As Material.BodySpecRow In dsMaterials.BodySpec.Rows
+            DrawTrapezium(pl, row.DS_Slope, row.US_Slope, row.TW, row.Offset, 260, row.TL, row.BL, New Double() {0, 0, 0})
+            areas.Add(Area(pl))
+        Next
+        Assert.Equal(New Double() {130, 342, 1800, 56}, areas)
     End Sub
 
-    Private Shared Function Area(ByVal p As AcadLWPolyline) As Double
-        Dim r As AcadRegion = Nothing
-        ConvertPolylineToRegion(p, r)
-        Area = r.Area
-        r.Delete()
-    End Function
-
     <Fact>
-    Public Sub Dump()
+    Public Sub DrawTrialSectionCutsZonesAndDrawsTheWaterLines()
         NewDrawing()
         DrawTrialSection()
-        For Each p As AcadLWPolyline In Drawn(Of AcadLWPolyline)("LWPolyline")
-            Console.WriteLine(p.Closed & " w=" & p.ConstantWidth & " " & String.Join(" ", CType(p.Coordinates, Double())) & If(p.Closed, " area=" & Area(p), ""))
-        Next
-        Console.WriteLine("others: " & String.Join(",", Drawn(Of AcadEntity)("Line").Count, Drawn(Of AcadEntity)("Region").Count, Drawn(Of AcadEntity)("Text").Count))
+        Dim polys As List(Of AcadLWPolyline) = Drawn(Of AcadLWPolyline)("LWPolyline")
+        Dim zones As List(Of AcadLWPolyline) = polys.Where(Function(p) p.Closed).ToList()
+        Assert.Equal(9, zones.Count)
+        Assert.Equal(2142, zones.Sum(Function(p) Area(p)), 6)
+        Dim lines As List(Of AcadLWPolyline) = polys.Where(Function(p) Not p.Closed).ToList()
+        Assert.Equal(New Double() {-199, -3, -1.5, -3, 10.5, -10, 201, -10}, CType(lines.Single(Function(p) p.ConstantWidth = 0.511).Coordinates, Double()))
+        Assert.Equal(New Double() {-199, -9, -7.5, -9, 10.5, -10, 201, -10}, CType(lines.Single(Function(p) p.ConstantWidth = 0.711).Coordinates, Double()))
+        Assert.Empty(Drawn(Of AcadEntity)("Region"))
+        Assert.Empty(Drawn(Of AcadEntity)("Line"))
     End Sub
 End Class
