@@ -21,7 +21,7 @@ Friend Module AppDriver
     ''' Runs the action on the one thread that holds all the windows of the test run: Mono's
     ''' Windows Forms posts a BackgroundWorker's completion to the first thread that made a window.
     ''' </summary>
-    Friend Function OnUi(ByVal action As Action, Optional ByVal minutes As Integer = 4) As Boolean
+    Friend Function OnUi(ByVal action As Action, Optional ByVal seconds As Integer = 30) As Boolean
         SyncLock work
             If uiThread Is Nothing Then
                 uiThread = New Thread(Sub()
@@ -44,7 +44,7 @@ Friend Module AppDriver
                      End Try
                      finished.Set()
                  End Sub)
-        If Not finished.Wait(TimeSpan.FromMinutes(minutes)) Then Return False
+        If Not finished.Wait(TimeSpan.FromSeconds(seconds)) Then Return False
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
         Return True
     End Function
@@ -134,6 +134,29 @@ Friend Module AppDriver
         Dim f As Form = Dialog("MessageBoxForm")
         If f Is Nothing Then Return Nothing
         Return String.Join(" ", f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f))))
+    End Function
+
+    ''' <summary>Raises a control's event through its protected On... method, as Windows Forms does for a user.</summary>
+    Friend Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, New Type() {e.GetType()}, Nothing).Invoke(c, New Object() {e})
+    End Sub
+
+    ''' <summary>Types the text into a grid cell and leaves the cell, as a user does (posted).</summary>
+    Friend Sub EditCell(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
+        grid.BeginInvoke(New MethodInvoker(Sub()
+                                               grid.CurrentCell = grid.Rows(row).Cells(column)
+                                               grid.BeginEdit(True)
+                                               grid.EditingControl.Text = text
+                                               grid.NotifyCurrentCellDirty(True)
+                                               grid.EndEdit()
+                                           End Sub))
+    End Sub
+
+    ''' <summary>True once the key filter lets the key through.</summary>
+    Friend Function KeyPasses(ByVal box As TextBox, ByVal key As Char) As Boolean
+        Dim e As New KeyPressEventArgs(key)
+        Raise(box, "OnKeyPress", e)
+        Return Not e.Handled
     End Function
 
     ''' <summary>Answers the open message box that holds the text, keeping what it said.</summary>
