@@ -393,6 +393,7 @@ Partial Friend Class MelneraForm
 
         selSet.Select(AcSelect.acSelectionSetAll)
         selSet.Erase()
+        bgAutoCAD_RunWorkerCompleted(sender, Nothing)
         reDrawBodyGeometry()
         ReDrawWaterLines()
     End Sub

@@ -1,12 +1,15 @@
 Imports System.IO
 
 Public Class AnalyzeTests
-    ''' <summary>Steps from the start to the Analyzer panel, with the section of the default data.</summary>
-    Friend Shared Function ToAnalyzer(ByVal folder As String) As Func(Of Boolean)()
+    ''' <summary>Steps from the start through Next to the Material panel, with the default data.</summary>
+    Friend Shared Function ToMaterial(ByVal folder As String) As Func(Of Boolean)()
         Return {AddressOf StartTrial, AddressOf BodyGeometryReady,
                 DoStep(Sub() Press(Main.btnBodySpecNext)), PickFolder(folder),
-                Answer("", "OK"), Answer("", "OK"), Answer("If you want", "OK"),
-                DoStep(Sub() Press(Main.btnMatSpecNext)), DoStep(Sub() Press(Main.btnIniValNext))}
+                Answer("", "OK"), Answer("", "OK"), Answer("If you want", "OK")}
+    End Function
+
+    Friend Shared Function ToAnalyzer(ByVal folder As String) As Func(Of Boolean)()
+        Return ToMaterial(folder).Concat({DoStep(Sub() Press(Main.btnMatSpecNext)), DoStep(Sub() Press(Main.btnIniValNext))}).ToArray()
     End Function
 
     ''' <summary>Job 6: Auto Run, Draw Down Normal, writes its output file in the drawing's folder.</summary>

@@ -1,0 +1,54 @@
+Imports Autodesk.AutoCAD.Interop.Common
+
+Public Class MaterialTests
+    ''' <summary>The xdata of a zone: density, Cee, phi and the material's name.</summary>
+    Friend Shared Function XData(ByVal zone As AcadEntity) As String
+        Dim types As Object = Nothing, values As Object = Nothing
+        zone.GetXData("", types, values)
+        Return String.Join(",", values(1)(0), values(1)(1), values(1)(2), values(2))
+    End Function
+
+    ''' <summary>Job 4: select, edit, Refresh, Next and Back on the Material panel.</summary>
+    <Fact>
+    Public Sub MaterialPanelEditsZonesAndRedrawsOnBack()
+        Dim grid As DataGridView = Nothing
+        Dim first As AcadLWPolyline = Nothing
+        RunProgram(AnalyzeTests.ToMaterial(NewFolder("Dam4")).Concat({
+            DoStep(Sub()
+                       grid = Main.MaterialsDataGridView
+                       grid.CurrentCell = grid.Rows(1).Cells(1)
+                       first = Acpoly
+                       Assert.Equal(ACAD_LWEIGHT.acLnWt050, first.Lineweight)
+                       grid.CurrentCell = grid.Rows(2).Cells(1)
+                       Assert.Equal(dsMaterials.Materials(2).handle, Acpoly.Handle)
+                       Assert.Equal({ACAD_LWEIGHT.acLnWt050, ACAD_LWEIGHT.acLnWt050, ACAD_LWEIGHT.acLnWt000}, {Acpoly.Lineweight, Actxt.Lineweight, first.Lineweight})
+                       EditCell(grid, 2, 1, "Clay")
+                       EditCell(grid, 2, 4, "45")
+                   End Sub),
+            Function() XData(Acpoly) = "20,45,35,Clay",
+            DoStep(Sub()
+                       Assert.Equal("Clay", Actxt.TextString)
+                       ModSpace1.AddLightWeightPolyline(New Double() {20, -12, 30, -12, 30, -14, 20, -14}).Closed = True
+                       Press(Main.btnRefresh)
+                   End Sub),
+            Function() dsMaterials.Materials.Count = 10,
+            DoStep(Sub()
+                       Assert.Equal("Additional Body 1", dsMaterials.Materials(9).Name)
+                       Press(Main.btnMatSpecNext)
+                   End Sub),
+            Function() Main.pnlInitialValues.Visible,
+            DoStep(Sub()
+                       Assert.Equal(ACAD_LWEIGHT.acLnWt000, Acpoly.Lineweight)
+                       Press(Main.btnIniValBack)
+                   End Sub),
+            Function() Main.pnlMaterial.Visible,
+            DoStep(Sub() Press(Main.btnMAtSpecBack)),
+            Function() Main.pnlBodySpec.Visible,
+            DoStep(Sub()
+                       Dim polys As List(Of AcadLWPolyline) = Drawn(Of AcadLWPolyline)("LWPolyline")
+                       Assert.Equal(4, polys.Where(Function(p) p.Closed).Count())
+                       Assert.Equal(3, polys.Where(Function(p) Not p.Closed).Count())
+                       Assert.Empty(Drawn(Of AcadEntity)("Text"))
+                   End Sub)}).ToArray())
+    End Sub
+End Class
