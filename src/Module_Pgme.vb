@@ -166,7 +166,7 @@ Partial Module Module_Pgme
             row.Cee = row.Cee * factor
             ' row.handle must resolve to a polyline in ThisDrawing1.
             l = ThisDrawing1.HandleToObject(row.handle)
-            SetXdataa(l, "Body", row.Density, row.Cee, row.Phi)
+            SetXdataa(l, row.Name, row.Density, row.Cee, row.Phi)
         Next
     End Sub
     Sub CycleThru(ByRef x As Object)

@@ -51,4 +51,48 @@ Public Class MaterialTests
                        Assert.Empty(Drawn(Of AcadEntity)("Text"))
                    End Sub)}).ToArray())
     End Sub
+
+    ''' <summary>Job 8: Settings > Parameters labels a zone drawn by hand and names each open line.</summary>
+    <Fact>
+    Public Sub ParametersLabelsNewZonesAndNamesOpenLines()
+        Dim said As New List(Of String)
+        RunProgram(AnalyzeTests.ToMaterial(NewFolder("Dam8")).Concat({
+            DoStep(Sub()
+                       ModSpace1.AddLightWeightPolyline(New Double() {20, -12, 30, -12, 30, -14, 20, -14}).Closed = True
+                       Main.BeginInvoke(New MethodInvoker(AddressOf Main.ToolStripMenuItem6.PerformClick))
+                   End Sub),
+            Answer("Line", "OK", said), Answer("Line", "OK", said),
+            DoStep(Sub()
+                       Assert.Equal({"MDDL/TWL Line", "Phreatic Line"}, said.Select(Function(t) If(t.Contains("Phreatic"), "Phreatic Line", "MDDL/TWL Line")).OrderBy(Function(t) t))
+                       Assert.Equal(10, dsMaterials.Materials.Count)
+                       Assert.Equal("20,30,35,Body 1", XData(CType(ThisDrawing1.HandleToObject(dsMaterials.Materials(9).handle), AcadEntity)))
+                   End Sub)}).ToArray())
+    End Sub
+
+    ''' <summary>Job 9: Kg and kN scale every material in the grid and in its zone's xdata, both ways.</summary>
+    <Fact>
+    Public Sub UnitsScaleMaterialsAndTheirXData()
+        Dim zone As AcadEntity = Nothing
+        RunProgram(AnalyzeTests.ToMaterial(NewFolder("Dam9")).Concat({
+            DoStep(Sub()
+                       zone = ThisDrawing1.HandleToObject(dsMaterials.Materials(0).handle)
+                       Main.tsmKg.PerformClick()
+                       Assert.Equal({"Density (Kg)", "Kg", "1000"}, {Main.dgvcDensity.HeaderText, sUnits, CStr(waterDensity)})
+                       Assert.Equal({2000.0, 3000, 35}, {dsMaterials.Materials(0).Density, dsMaterials.Materials(0).Cee, dsMaterials.Materials(0).Phi})
+                       Assert.Equal("2000,3000,35,Body 1", XData(zone))
+                       Main.tsmKN.PerformClick()
+                       Assert.Equal({"Cee (kN)", "kN", "10"}, {Main.dgvcCee.HeaderText, sUnits, CStr(waterDensity)})
+                       Assert.Equal("20,30,35,Body 1", XData(zone))
+                   End Sub)}).ToArray())
+    End Sub
+
+    ''' <summary>Job 11: Project > Quit saves the drawing and quits the AutoCAD stand-in.</summary>
+    <Fact>
+    Public Sub QuitSavesTheDrawingAndQuitsAutoCAD()
+        Dim folder As String = NewFolder("Dam11")
+        RunProgram(AnalyzeTests.ToMaterial(folder).Concat({
+            DoStep(Sub() Main.BeginInvoke(New MethodInvoker(AddressOf Main.ToolStripMenuItem4.PerformClick)))}).ToArray())
+        Assert.True(Acad_Appln.HasQuit)
+        Assert.Contains("Body 9", IO.File.ReadAllText(IO.Path.Combine(folder, "Dam11.dwg")))
+    End Sub
 End Class
