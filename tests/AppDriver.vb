@@ -182,6 +182,17 @@ Friend Module AppDriver
                End Function
     End Function
 
+    ''' <summary>Types the file's path into the open dialog's name box and presses Open.</summary>
+    Friend Function OpenFile(ByVal file As String) As Func(Of Boolean)
+        Return Function()
+                   Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) AllControls(x).OfType(Of Button).Any(Function(b) b.Text.Replace("&", "") = "Open"))
+                   If f Is Nothing Then Return False
+                   AllControls(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = file
+                   Click(f, "Open")
+                   Return True
+               End Function
+    End Function
+
     ''' <summary>Types "x,y" into the stand-in's point prompt and presses OK.</summary>
     Friend Function GivePoint(ByVal x As Double, ByVal y As Double) As Func(Of Boolean)
         Return Function()
