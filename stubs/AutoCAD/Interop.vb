@@ -538,7 +538,7 @@ Namespace Autodesk.AutoCAD.Interop
             doc = owner
         End Sub
 
-        ''' <summary>A point typed as "x,y"; Cancel throws, as Esc does in AutoCAD.</summary>
+        ''' <summary>A point typed as "x,y", asked again until it is one; Cancel throws, as Esc does in AutoCAD.</summary>
         Public Function GetPoint(Optional ByVal Point As Object = Nothing, Optional ByVal Prompt As String = "") As Object
             Using f As New Form(), box As New TextBox(), ok As New Button(), cancel As New Button(), label As New Label()
                 f.Name = "PointPrompt"
@@ -557,9 +557,16 @@ Namespace Autodesk.AutoCAD.Interop
                 f.Controls.AddRange(New Control() {label, box, ok, cancel})
                 f.AcceptButton = ok
                 f.CancelButton = cancel
-                If f.ShowDialog() <> DialogResult.OK Then Throw New OperationCanceledException("User input is cancelled")
-                Dim v As Double() = box.Text.Split(","c).Select(Function(s) Double.Parse(s.Trim(), Globalization.CultureInfo.InvariantCulture)).ToArray()
-                Return New Double() {v(0), v(1), 0}
+                Dim v As Double() = Nothing
+                Do
+                    If f.ShowDialog() <> DialogResult.OK Then Throw New OperationCanceledException("User input is cancelled")
+                    Dim parts As String() = box.Text.Split(","c)
+                    Dim x, y As Double
+                    If parts.Length = 2 AndAlso Double.TryParse(parts(0), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, x) AndAlso
+                       Double.TryParse(parts(1), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, y) Then v = New Double() {x, y, 0}
+                    label.Text = "Invalid point. " & Prompt
+                Loop While v Is Nothing
+                Return v
             End Using
         End Function
 
