@@ -178,10 +178,10 @@ Namespace Autodesk.AutoCAD.Interop.Common
         Public Property Layer As String
         Public Property Color As ACAD_COLOR
         Public Property Lineweight As ACAD_LWEIGHT
-        Public Property Highlighted As Boolean
+        Private highlighted As Boolean
 
         Public Sub Highlight(ByVal HighlightFlag As Boolean)
-            Highlighted = HighlightFlag
+            highlighted = HighlightFlag
         End Sub
 
         Public Function Copy() As Object
@@ -460,11 +460,25 @@ Namespace Autodesk.AutoCAD.Interop.Common
         End Sub
     End Class
 
-    Public Class AcadText
+    ''' <summary>An entity placed at one point: a text or a point.</summary>
+    Public MustInherit Class AcadPlacedEntity
         Inherits AcadEntity
+        Protected at As Double()
+
+        Friend Overrides Sub CopyState()
+            MyBase.CopyState()
+            at = CType(at.Clone(), Double())
+        End Sub
+
+        Friend Overrides Function Shape() As Geometry
+            Return Geo.Factory.CreatePoint(New Coordinate(at(0), at(1)))
+        End Function
+    End Class
+
+    Public Class AcadText
+        Inherits AcadPlacedEntity
         Public Property TextString As String
         Public Property Height As Double
-        Private at As Double()
 
         Friend Sub New(ByVal text As String, ByVal point As Double(), ByVal size As Double)
             TextString = text
@@ -477,21 +491,6 @@ Namespace Autodesk.AutoCAD.Interop.Common
                 Return "AcDbText"
             End Get
         End Property
-
-        Public ReadOnly Property InsertionPoint() As Object
-            Get
-                Return at.Clone()
-            End Get
-        End Property
-
-        Friend Overrides Sub CopyState()
-            MyBase.CopyState()
-            at = CType(at.Clone(), Double())
-        End Sub
-
-        Friend Overrides Function Shape() As Geometry
-            Return Geo.Factory.CreatePoint(New Coordinate(at(0), at(1)))
-        End Function
 
         Friend Overrides Function Kind() As String
             Return "TEXT"
@@ -510,8 +509,7 @@ Namespace Autodesk.AutoCAD.Interop.Common
     End Class
 
     Public Class AcadPoint
-        Inherits AcadEntity
-        Private at As Double()
+        Inherits AcadPlacedEntity
 
         Friend Sub New(ByVal point As Double())
             at = point
@@ -522,21 +520,6 @@ Namespace Autodesk.AutoCAD.Interop.Common
                 Return "AcDbPoint"
             End Get
         End Property
-
-        Public ReadOnly Property Coordinates() As Object
-            Get
-                Return at.Clone()
-            End Get
-        End Property
-
-        Friend Overrides Sub CopyState()
-            MyBase.CopyState()
-            at = CType(at.Clone(), Double())
-        End Sub
-
-        Friend Overrides Function Shape() As Geometry
-            Return Geo.Factory.CreatePoint(New Coordinate(at(0), at(1)))
-        End Function
 
         Friend Overrides Function Kind() As String
             Return "POINT"

@@ -218,10 +218,10 @@ Namespace Autodesk.AutoCAD.Interop
     End Class
 
     Public Class AcadViewport
-        Public Property GridSpacing As Double()
+        Private grid As Double()
 
         Public Sub SetGridSpacing(ByVal XSpacing As Double, ByVal YSpacing As Double)
-            GridSpacing = New Double() {XSpacing, YSpacing}
+            grid = New Double() {XSpacing, YSpacing}
         End Sub
     End Class
 
