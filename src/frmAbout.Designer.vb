@@ -88,7 +88,7 @@ Partial Class frmAbout
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmAbout"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "About"
         Me.ResumeLayout(False)
 
