@@ -72,7 +72,11 @@ Public Class AnalyzeTests
         For i As Integer = 0 To 3
             Dim file As String = Path.Combine(folder, files(i))
             steps.AddRange(Analyze(cases(i)))
-            steps.Add(DoStep(Sub() Assert.Equal(12, CheckedFactors(file).Count)))
+            Dim firstCentre As String = If(i < 2, "Centre X: -22,Y: 11;", "Centre:X 22,Y: 11;")
+            steps.Add(DoStep(Sub()
+                                 Assert.Equal(12, CheckedFactors(file).Count)
+                                 Assert.Contains("At Radius:22 m; & " & firstCentre, IO.File.ReadAllText(file))
+                             End Sub))
         Next
         RunProgram(steps.ToArray())
     End Sub

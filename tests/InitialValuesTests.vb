@@ -14,6 +14,8 @@ Public Class InitialValuesTests
                            Main.txtIR.Text = "24.50"
                            Raise(Main.txtIR, "OnLeave", EventArgs.Empty)
                            Assert.False(KeyPasses(Main.txtIR, "."c))
+                           Main.txtIR.SelectAll()
+                           Assert.True(KeyPasses(Main.txtIR, "."c))
                            Main.txtRI.Text = "x"
                            Raise(Main.txtRI, "OnLeave", EventArgs.Empty)
                            Assert.Equal({"24.5", "0.00"}, {Main.txtIR.Text, Main.txtRI.Text})
