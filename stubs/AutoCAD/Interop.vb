@@ -71,13 +71,14 @@ Namespace Autodesk.AutoCAD.Interop
         Public Property Limits As Object
         Public Property WindowState As AcWindowState
         Public Property FullName As String = ""
-        Private active As AcadLayer
+        Public Property ActiveLayer As AcadLayer
+        Friend SortTable As AcadSortentsTable
 
         Friend Sub New(ByVal owner As AcadApplication)
             app = owner
             ModelSpace = New AcadModelSpace(Me)
             Layers = New AcadLayers(Me)
-            active = Layers.Add("0")
+            ActiveLayer = Layers.Add("0")
             Utility = New AcadUtility(Me)
             SelectionSets = New AcadSelectionSets(Me)
         End Sub
@@ -95,15 +96,6 @@ Namespace Autodesk.AutoCAD.Interop
             End Get
         End Property
 
-        Public Property ActiveLayer() As AcadLayer
-            Get
-                Return active
-            End Get
-            Set(ByVal value As AcadLayer)
-                active = value
-            End Set
-        End Property
-
         Friend ReadOnly Property Entities() As List(Of AcadEntity)
             Get
                 Return order
@@ -115,7 +107,7 @@ Namespace Autodesk.AutoCAD.Interop
             e.Deleted = False
             e.SetHandle(nextHandle)
             nextHandle += 1
-            If e.Layer Is Nothing Then e.Layer = active.Name
+            If e.Layer Is Nothing Then e.Layer = ActiveLayer.Name
             order.Add(e)
             byHandle.Add(e.Handle, e)
         End Sub
@@ -152,7 +144,7 @@ Namespace Autodesk.AutoCAD.Interop
             For Each l As AcadLayer In Layers
                 lines.Add(String.Join(vbTab, "LAYER", l.Name, CInt(l.Color), If(l.LayerOn, 1, 0)))
             Next
-            lines.Add("ACTIVE" & vbTab & active.Name)
+            lines.Add("ACTIVE" & vbTab & ActiveLayer.Name)
             For Each e As AcadEntity In order
                 lines.Add(String.Join(vbTab, "ENTITY", e.Handle, e.Kind(), e.Layer, CInt(e.Color), CInt(e.Lineweight), e.DataText()))
                 Dim x As String = e.XDataText()
@@ -175,7 +167,7 @@ Namespace Autodesk.AutoCAD.Interop
                         l.Color = CType(Integer.Parse(f(2)), ACAD_COLOR)
                         l.LayerOn = f(3) = "1"
                     Case "ACTIVE"
-                        active = Layers.Item(f(1))
+                        ActiveLayer = Layers.Item(f(1))
                     Case "ENTITY"
                         Dim e As AcadEntity = Create(f(2))
                         e.Doc = Me
@@ -324,20 +316,19 @@ Namespace Autodesk.AutoCAD.Interop
     ''' <summary>Holds the sort-entities table of model space, which keeps the draw order.</summary>
     Public Class AcadDictionary
         Private ReadOnly doc As AcadDocument
-        Private Shared ReadOnly tables As New Dictionary(Of AcadDocument, AcadSortentsTable)
 
         Friend Sub New(ByVal owner As AcadDocument)
             doc = owner
         End Sub
 
         Public Function GetObject(ByVal Name As String) As Object
-            If Name <> "ACAD_SORTENTS" OrElse Not tables.ContainsKey(doc) Then Throw New KeyNotFoundException(Name)
-            Return tables(doc)
+            If Name <> "ACAD_SORTENTS" OrElse doc.SortTable Is Nothing Then Throw New KeyNotFoundException(Name)
+            Return doc.SortTable
         End Function
 
         Public Function AddObject(ByVal Name As String, ByVal ObjectName As String) As Object
-            tables(doc) = New AcadSortentsTable(doc)
-            Return tables(doc)
+            doc.SortTable = New AcadSortentsTable(doc)
+            Return doc.SortTable
         End Function
     End Class
 
