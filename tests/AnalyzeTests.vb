@@ -14,7 +14,7 @@ Public Class AnalyzeTests
     End Function
 
     ''' <summary>The steps of one analysis: the load case, Auto Run or a picked centre, Analyze and its messages.</summary>
-    Private Shared Function Analyze(ByVal loadCase As Func(Of RadioButton), Optional ByVal centre As Double() = Nothing) As Func(Of Boolean)()
+    Friend Shared Function Analyze(ByVal loadCase As Func(Of RadioButton), Optional ByVal centre As Double() = Nothing) As Func(Of Boolean)()
         Dim steps As New List(Of Func(Of Boolean)) From {
             DoStep(Sub()
                        loadCase().Checked = True

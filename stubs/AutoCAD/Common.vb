@@ -618,7 +618,7 @@ Namespace Autodesk.AutoCAD.Interop.Common
         End Function
 
         Friend Overrides Function Shape() As Geometry
-            Return Area_.Boundary
+            Return If(Area_.IsEmpty, Area_, Area_.Boundary)
         End Function
 
         Friend Overrides Function Kind() As String

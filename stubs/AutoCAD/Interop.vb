@@ -561,11 +561,11 @@ Namespace Autodesk.AutoCAD.Interop
             End Using
         End Function
 
-        ''' <summary>Picks the entity nearest to the point the user gives.</summary>
+        ''' <summary>Picks the entity nearest to the point the user gives, of those a user can pick: on a layer that is on, with a shape that is not empty. Erased ones have left the drawing.</summary>
         Public Sub GetEntity(ByRef Object_ As Object, ByRef PickedPoint As Object, Optional ByVal Prompt As String = "")
             Dim p As Double() = CType(GetPoint(, Prompt), Double())
             Dim at As Point = Geo.Factory.CreatePoint(New Coordinate(p(0), p(1)))
-            Object_ = doc.Entities.Where(Function(e) e.Shape() IsNot Nothing).OrderBy(Function(e) e.Shape().Distance(at)).First()
+            Object_ = doc.Entities.Where(Function(e) doc.Layers.Item(e.Layer).LayerOn AndAlso e.Shape() IsNot Nothing AndAlso Not e.Shape().IsEmpty).OrderBy(Function(e) e.Shape().Distance(at)).First()
             PickedPoint = p
         End Sub
     End Class
