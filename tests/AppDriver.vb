@@ -184,6 +184,8 @@ Friend Module AppDriver
 
     ''' <summary>Types the file's path into the open dialog's name box and presses Open.</summary>
     Friend Function OpenFile(ByVal file As String) As Func(Of Boolean)
+        ' Mono's dialog falls back to the Desktop when its last folder is gone, and stops on a message if that is missing too.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         Return Function()
                    Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) AllControls(x).OfType(Of Button).Any(Function(b) b.Text.Replace("&", "") = "Open"))
                    If f Is Nothing Then Return False
