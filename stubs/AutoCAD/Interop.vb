@@ -565,7 +565,9 @@ Namespace Autodesk.AutoCAD.Interop
         Public Sub GetEntity(ByRef Object_ As Object, ByRef PickedPoint As Object, Optional ByVal Prompt As String = "")
             Dim p As Double() = CType(GetPoint(, Prompt), Double())
             Dim at As Point = Geo.Factory.CreatePoint(New Coordinate(p(0), p(1)))
-            Object_ = doc.Entities.Where(Function(e) doc.Layers.Item(e.Layer).LayerOn AndAlso e.Shape() IsNot Nothing AndAlso Not e.Shape().IsEmpty).OrderBy(Function(e) e.Shape().Distance(at)).First()
+            Object_ = (From e In doc.Entities Where doc.Layers.Item(e.Layer).LayerOn
+                       Let s = e.Shape() Where s IsNot Nothing AndAlso Not s.IsEmpty
+                       Order By s.Distance(at) Select e).First()
             PickedPoint = p
         End Sub
     End Class
