@@ -50,17 +50,21 @@ Partial Friend Class MelneraForm
                 Dim myDs As New DataSet
                 ' APPData.xml must sit beside the executable. Only the first row of the first
                 ' table is read, and it must hold every txt column used below. A missing file, row
-                ' or column throws, and the rest of the setup is skipped.
-                myDs.ReadXml(AppPath & "APPData.xml")
-                Dim myDr As DataRow = myDs.Tables(0).Rows(0)
-                txtIR.Text = myDr("txtIR").ToString
-                txtRI.Text = myDr("txtRI").ToString
-                txtNI.Text = myDr("txtNI").ToString
-                txtSW.Text = myDr("txtSW").ToString
-                txtLMX.Text = myDr("txtLMX").ToString
-                txtLMY.Text = myDr("txtLMY").ToString
-                txtLI.Text = myDr("txtLI").ToString
-                txtEC.Text = myDr("txtEC").ToString
+                ' or column throws; the error is shown, and the rest of the setup goes on.
+                Try
+                    myDs.ReadXml(AppPath & "APPData.xml")
+                    Dim myDr As DataRow = myDs.Tables(0).Rows(0)
+                    txtIR.Text = myDr("txtIR").ToString
+                    txtRI.Text = myDr("txtRI").ToString
+                    txtNI.Text = myDr("txtNI").ToString
+                    txtSW.Text = myDr("txtSW").ToString
+                    txtLMX.Text = myDr("txtLMX").ToString
+                    txtLMY.Text = myDr("txtLMY").ToString
+                    txtLI.Text = myDr("txtLI").ToString
+                    txtEC.Text = myDr("txtEC").ToString
+                Catch ex As Exception
+                    XMessageBox.Show(ex.Message, AT, XMessageBoxButtons.OK, XMessageBoxIcon.Error)
+                End Try
                 Command1.Enabled = False
                 ' InitializeData replaces dsMaterials, so the binding sources are pointed at it
                 ' only after this call.
@@ -84,6 +88,9 @@ Partial Friend Class MelneraForm
                 Application.Exit()
             End If
         Catch ex As Exception
+            ' The error is shown; a program whose form is still hidden ends, as after Refused.
+            XMessageBox.Show(ex.Message, AT, XMessageBoxButtons.OK, XMessageBoxIcon.Error)
+            If Not Me.Visible Then Application.Exit()
         End Try
     End Sub
     Private Sub MelneraForm_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
@@ -147,12 +154,15 @@ Retry:
             fd = New OpenFileDialog
             fd.Filter = "Drawings(*.dwg)|*.dwg"
             If fd.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                doRetry = False
                 ' The application object is taken from the current drawing before that drawing is
                 ' closed without saving. The new drawing is then opened through the same
-                ' application.
-                Acad_Appln = ThisDrawing1.Application
-                ThisDrawing1.Close(False)
+                ' application. On a retry that drawing is already closed, so only the open is
+                ' repeated.
+                If Not doRetry Then
+                    Acad_Appln = ThisDrawing1.Application
+                    ThisDrawing1.Close(False)
+                End If
+                doRetry = False
                 ThisDrawing1 = Acad_Appln.Documents.Open(fd.FileName)
                 ModSpace1 = ThisDrawing1.ModelSpace
                 ' The window stays minimized while OpenDrgPlatform runs and is maximized only
@@ -200,6 +210,7 @@ Retry:
             ThisDrawing1.Application.WindowState = Autodesk.AutoCAD.Interop.Common.AcWindowState.acMax
             ViewProperties(1)
         Catch ex As Exception
+            XMessageBox.Show(ex.Message, AT, XMessageBoxButtons.OK, XMessageBoxIcon.Error)
         End Try
     End Sub
 End Class

@@ -109,7 +109,8 @@ Partial Friend Class MelneraForm
             XMessageBox.Show("Output File(s) created in the same directory of the AutoCAD Drawing!", AT, XMessageBoxButtons.OK, MessageBoxIcon.Information)
             XMessageBox.Show("DONE!" & vbCrLf & "The Active Layer is having Critical Slip Circle!", AT, XMessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
-
+            ' A failed analysis leaves its output file open; it is closed here.
+            FileClose(1)
         End Try
         Me.Show()
     End Sub
@@ -174,12 +175,13 @@ Partial Friend Class MelneraForm
                         End If
 
                     End If
-                    ' An error from SaveAs is ignored and isSaved is still set, so the prompt is
-                    ' not shown again.
+                    ' An error from SaveAs is shown and isSaved stays unset, so the prompt is shown
+                    ' again.
                     Try
                         ThisDrawing1.SaveAs(savanameTemp)
                     Catch ex As Exception
-
+                        XMessageBox.Show(ex.Message, AT, XMessageBoxButtons.OK, XMessageBoxIcon.Error)
+                        Exit Sub
                     End Try
 
                     isSaved = True
@@ -283,8 +285,8 @@ Partial Friend Class MelneraForm
             End Try
 
             ' If the label handle cannot be resolved, a new 0.3-high label is placed at the body's
-            ' centroid. A temporary region gives the centroid and is deleted straight after.
-            ' Centroid has only X and Y, so Z is set to 0 for AddText.
+            ' centroid, and its handle is stored on the row. A temporary region gives the centroid
+            ' and is deleted straight after. Centroid has only X and Y, so Z is set to 0 for AddText.
             Try
                 Actxt = ThisDrawing1.HandleToObject(materialRow.TxtHandle)
             Catch ex As Exception
@@ -300,6 +302,7 @@ Partial Friend Class MelneraForm
                 pt1(2) = 0.0
                 tmpRegg.Delete()
                 Actxt = ThisDrawing1.ModelSpace.AddText(materialRow.Name, pt1, 0.3)
+                materialRow.TxtHandle = Actxt.Handle
 
             End Try
 
@@ -423,8 +426,8 @@ Partial Friend Class MelneraForm
     End Sub
 
     ''' <summary>
-    ''' Column 8 is the delete column. Rows 0 to 2 are the three fixed bodies. A row that has not
-    ''' yet been committed is not removed.
+    ''' Column 8 is the delete column. Rows 0 to 2 are the three fixed bodies, and row -1 is its
+    ''' header. A row that has not yet been committed is not removed.
     ''' </summary>
     Private Sub dgvBodySpec_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvBodySpec.CellClick
         If e.ColumnIndex = 8 Then
@@ -436,7 +439,7 @@ Partial Friend Class MelneraForm
                     row = drv.Row
                     dsMaterials.BodySpec.Rows.Remove(row)
                 End If
-            Else
+            ElseIf e.RowIndex >= 0 Then
                 XMessageBox.Show("The Program does not envisage for deletion of the initial three Bodies viz., Core, Main Dam  and Foundation for running the program. However you can change the Names or values to suit your project requirement.", AT, XMessageBoxButtons.OK, XMessageBoxIcon.Exclamation)
             End If
         End If

@@ -86,7 +86,8 @@ Partial Friend Class MelneraForm
     End Sub
 
     Private Sub bgAutoCAD_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgAutoCAD.RunWorkerCompleted
-
+        ' Without a drawing (the user cancelled AutoCAD's start) the panel stays waiting.
+        If ThisDrawing1 Is Nothing Then Exit Sub
         ThisDrawing1.Application.WindowState = AcWindowState.acMax
 
         pbCADLoading.Visible = False

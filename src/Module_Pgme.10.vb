@@ -106,8 +106,8 @@ Partial Module Module_Pgme
             If Err.Number <> 0 Then MsgBox("Error in gnerating Reg2, this may be resolved")
             For Each Ent In LowerPart2 : Ent.Delete() : Next
             For Each Ent In LowerPart1 : Ent.Delete() : Next
-            Line1.Delete()
         End If
+        Line1.Delete()
     End Sub
 
 End Module

@@ -44,7 +44,7 @@ Partial Module Module_Pgme
         Lis1 = Reg.IntersectWith(Li, AcExtendOption.acExtendNone)
         ' IntersectWith returns flat x,y,z triples, so fewer than six values means the cut meets
         ' the region fewer than twice.
-        If UBound(Lis1) < 5 Then Exit Sub
+        If UBound(Lis1) < 5 Then LWPl.Delete() : Li.Delete() : Exit Sub
         Dim k As Integer
         Dim AA As Object
         Dim L As AcadLine
@@ -95,7 +95,7 @@ Partial Module Module_Pgme
         ThisDrawing1.Application.Update()
         ThisDrawing1.Application.ZoomExtents()
 
-        ' From here to the end of the sub, errors are skipped silently.
+        ' From here to the region's creation, errors are skipped silently.
         On Error Resume Next
         Dim SelSet2 As AcadSelectionSet
 
@@ -124,9 +124,15 @@ Partial Module Module_Pgme
         Dim Lis2(SelSet2.Count - 1) As AcadLine
         k = 0
         For Each L In SelSet2
-            Lis2(k) = L
-            k = k + 1
+            ' Only the region's own edges and the chord are taken; other lines in the window stay.
+            If Array.IndexOf(Lis, L) >= 0 Or L Is DLN(0) Then
+                Lis2(k) = L
+                k = k + 1
+            End If
         Next
+        ReDim Preserve Lis2(k - 1)
+        ' A failed split is raised to the caller; only the clean-up below skips errors.
+        On Error GoTo 0
         Reg1 = ThisDrawing1.ModelSpace.AddRegion(Lis2)
 
 
@@ -136,7 +142,8 @@ Partial Module Module_Pgme
         R = Reg1(0).Copy
         Reg.Boolean(AcBooleanType.acSubtraction, R)
         Reg2 = Reg
-        SelSet2.Erase()
+        On Error Resume Next
+        For Each L In Lis2 : L.Delete() : Next
 
         Dim LI1 As AcadLine
         For Each LI1 In Lis
@@ -233,7 +240,7 @@ Partial Module Module_Pgme
                                   ByVal dataValue1 As String)
         If PL1.ObjectName <> "AcDbPolyline" Then
             MsgBox("The selecte boundary is not Polyline. Please select polyline boundary and proceed")
-            End
+            Exit Sub
         End If
 
         Dim PL As AcadLWPolyline
@@ -316,11 +323,19 @@ ErrorHandler:
 
         Dim I As Integer
         ' Lines are chained by exact endpoint equality, growing the point list at its head or
-        ' tail. A line touching neither current end is dropped. The exploded lines are deleted,
-        ' and the polyline is left open.
+        ' tail. A line touching neither current end changes places with a later one that does,
+        ' so lines out of ring order are chained too. The exploded lines are deleted, and the
+        ' polyline is left open.
         For I = 1 To a.Length - 1
             Dim L1 As AcadLine
             Dim pt11 As Double()
+            For N As Integer = I To a.Length - 1
+                Dim s As Double() = a(N).StartPoint, e As Double() = a(N).EndPoint
+                If (s(0) = pt1(0) And s(1) = pt1(1)) Or (s(0) = pt2(0) And s(1) = pt2(1)) Or (e(0) = pt1(0) And e(1) = pt1(1)) Or (e(0) = pt2(0) And e(1) = pt2(1)) Then
+                    L1 = a(N) : a(N) = a(I) : a(I) = L1
+                    Exit For
+                End If
+            Next
             L1 = a(I)
             pt11 = L1.StartPoint
             Dim pt22 As Double()

@@ -149,8 +149,9 @@ Partial Module Module_Pgme
                     End If
 
                 Else
-                    ' If the stored xdata cannot be read as a name plus three values, the body
-                    ' gets a new name and the default values, and SetXdataa overwrites its xdata.
+                    ' If the stored xdata cannot be read as a name plus three values, the label
+                    ' just added is removed, the body gets a new name and the default values, and
+                    ' SetXdataa overwrites its xdata.
                     Try
                         Dim Nama As String = "UnnamedBody"
                         Try
@@ -162,7 +163,7 @@ Partial Module Module_Pgme
                         ' Set the handle of the text
                         dsMaterials.Materials.AddMaterialsRow(Nama, ent.Handle, cursorText.Handle, xdataOut(1)(0), xdataOut(1)(1), xdataOut(1)(2))
                     Catch exx As Exception
-
+                        cursorText.Delete()
                         i += 1
                         If MelneraForm.tsmKg.Checked = True Then
                             ' Body Material Counter

@@ -162,8 +162,8 @@ Partial Module Module_Pgme
 
             shouldVerify = False
 
-            ' shouldVerify stays True while either line is missing, so the selection is rebuilt
-            ' and checked again after the message.
+            ' While either line is missing, the message is shown and the analysis ends, so the
+            ' user can draw the line and retry.
             If Not (mddlTwlLineFound And piezoLineFound) Then
                 If Not piezoLineFound And Not mddlTwlLineFound Then
                     XMessageBox.Show("Both Piezo Line and Minimum Draw Down Level Line are missing. Draw them and Set Parameters before you retry.", AT, XMessageBoxButtons.OK, XMessageBoxIcon.Stop)
@@ -172,7 +172,7 @@ Partial Module Module_Pgme
                 Else
                     XMessageBox.Show("Minimum Draw Down Level Line is missing. Draw one and Set Parameters before you retry.", AT, XMessageBoxButtons.OK, XMessageBoxIcon.Stop)
                 End If
-                shouldVerify = True
+                Throw New InvalidOperationException("The piezo line or the drawdown line is missing")
             End If
 
         End While

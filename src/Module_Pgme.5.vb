@@ -9,7 +9,7 @@ Partial Module Module_Pgme
     Public Sub AnalysisDS(ByRef x As Object)
         ' X4 is a Short, so 2*Rad1/txtSliceWidth is rounded to a whole count. The loop runs 0 To
         ' X4 inclusive, giving X4 + 1 slices. For example, Rad1 = 20 and width 2 give X4 = 20 and
-        ' 21 slices, with the first left edge 25 units left of the centre.
+        ' 21 slices, from 20 units left of the centre to 22 right of it, so the whole circle is cut.
         Dim X4 As Short
         Dim uX As Double
         Dim sUt As Double
@@ -26,7 +26,7 @@ Partial Module Module_Pgme
             '-----------------------------------------
             'place a polyline equal to slice size
             '-----------------------------------------
-            PointsPoly1(0) = objLocusPt(0) - (Rad1) - 5 + X1 * txtSliceWidth
+            PointsPoly1(0) = objLocusPt(0) - (Rad1) + X1 * txtSliceWidth
             PointsPoly1(1) = objLocusPt(1) + 5
             PointsPoly1(2) = PointsPoly1(0)
             ' The bottom edge sits at centre Y - Rad1 - 1, one unit below the lowest point of the

@@ -20,6 +20,7 @@ Partial Module Module_Pgme
        ts2 = FSO.CreateTextFile(ThisDrawing1.Path & "\1.Output_Drawdown_Normal.txt", True)
        ts3 = FSO.CreateTextFile(ThisDrawing1.Path & "\4.Output_SteadySeepage_Earthquake.txt", True)
        ts4 = FSO.CreateTextFile(ThisDrawing1.Path & "\3.Output_Drawdown_Earthquake.txt", True)
+       ts1.Close() : ts2.Close() : ts3.Close() : ts4.Close()
    End Sub
 
    Public Sub WriteDataToInputFile(ByRef x)

@@ -4,9 +4,10 @@ Partial Module Module_Pgme
     Public Sub AnalysisUS(ByRef x)
 
         For X1 = 0 To 2 * Rad1 / txtSliceWidth
-            ' Each strip starts 5 left of the circle's leftmost x. It reaches from 5 above the
-            ' centre to 1 below the circle's lowest point, so it always spans the full arc depth.
-            PointsPoly1(0) = objLocusPt(0) - Rad1 - 5 + X1 * txtSliceWidth
+            ' The strips start at the circle's leftmost x and run past its rightmost x. Each reaches
+            ' from 5 above the centre to 1 below the circle's lowest point, so it always spans the
+            ' full arc depth.
+            PointsPoly1(0) = objLocusPt(0) - Rad1 + X1 * txtSliceWidth
             PointsPoly1(1) = objLocusPt(1) + 5
             PointsPoly1(2) = PointsPoly1(0)
             PointsPoly1(3) = PointsPoly1(1) - 5 - Rad1 - 1

@@ -172,12 +172,14 @@ Partial Module Module_Pgme
             End If
 
         Next
+        ' Errors are skipped only in the loop above.
+        On Error GoTo 0
         ' The last sorted region has nothing after it, so an unchanged copy is kept.
         ReDim Preserve WorkingRegion(j)
         WorkingRegion(j) = SortedCurvedArray1(j, 0).Copy
-        ' Only copies are kept in WorkingRegion, so the sorted originals are removed.
-        For Each ent In SortedCurvedArray1
-            ent.Delete()
+        ' Only copies are kept in WorkingRegion, so the sorted originals in column 0 are removed.
+        For i = 0 To UBound(SortedCurvedArray1, 1)
+            SortedCurvedArray1(i, 0).Delete()
         Next
         k = UBound(WorkingRegion)
         For i = 0 To k

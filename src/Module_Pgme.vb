@@ -307,6 +307,7 @@ Partial Module Module_Pgme
                     Lyr1.color = 5 + X2
 
                     Dim Retry1 As Boolean = False
+                    Dim Tries As Integer = 0
 
                     Do
                         Retry1 = False
@@ -369,8 +370,10 @@ Partial Module Module_Pgme
                                 AnalysisDS(1)
                             End If
                         Catch ex As Exception
-                            ' Any exception in the attempt retries with the radius 0.01 larger.
-                            ' There is no retry limit, so this repeats until an attempt succeeds.
+                            ' An exception in the attempt retries with the radius 0.01 larger, ten
+                            ' times at most; an error that outlasts them ends the analysis.
+                            Tries = Tries + 1
+                            If Tries > 10 Then Throw
                             Retry1 = True
                             Rad1 = Rad1 + 0.01
                         End Try

@@ -31,6 +31,38 @@ Public Class AnalysisRuleTests
         Assert.Equal(New Object() {1.0, 10.0, 0.0, 2.0, 20.0, 0.0, 3.0, 30.0, 0.0, 4.0, 40.0, 0.0}, CType(ModuleValue("BP1"), Object()))
     End Sub
 
+    ''' <summary>The slices of both routines, 2 wide, cover the whole slip mass of a zone that reaches the circle's right end.</summary>
+    <Fact>
+    Public Sub SlicesCoverTheWholeSlipMass()
+        For Each c As Object() In {New Object() {3.0, 6.0, New Action(Sub() AnalysisDS(1))}, New Object() {3.5, 0.25, New Action(Sub() AnalysisUS(1))}}
+            NewDrawing()
+            Dim zone As AcadLWPolyline = ModSpace1.AddLightWeightPolyline(New Double() {10, -30, 30, -30, 30, 10, 10, 10})
+            zone.Closed = True
+            SetXdataa(zone, "Clay", 20, 30, 35)
+            Dim zones As Autodesk.AutoCAD.Interop.AcadSelectionSet = ThisDrawing1.SelectionSets.Add("zones")
+            zones.AddItems(New AcadEntity() {zone})
+            Dim arc As AcadArc = ModSpace1.AddArc(New Double() {0, 0, 0}, 20, c(0), c(1))
+            Dim chord As AcadLine = ModSpace1.AddLine(arc.StartPoint, arc.EndPoint)
+            ModuleValue("SelSet1") = zones
+            ModuleValue("ARC11") = arc
+            ModuleValue("ArcArray") = New AcadEntity() {arc, chord}
+            ModuleValue("objLocusPt") = New Double() {0, 0, 0}
+            ModuleValue("PiezoLine") = ModSpace1.AddLightWeightPolyline(New Double() {-50, 5, 50, 5})
+            ModuleValue("MDDL_TWLLine") = ModSpace1.AddLightWeightPolyline(New Double() {-50, -2, 50, -2})
+            Rad1 = 20
+            txtSliceWidth = "2"
+            OnUi(Sub()
+                     CType(c(2), Action)()
+                     SlopeAnaly.My.MyProject.Forms.MelneraForm = Nothing
+                 End Sub)
+            Dim sliced As Double = Drawn(Of AcadRegion)("Region").Sum(Function(r) r.Area)
+            Dim mass As AcadRegion = Nothing
+            ConvertPolylineToRegion(zone, mass)
+            mass.Boolean(AcBooleanType.acIntersection, ModSpace1.AddRegion(New AcadEntity() {arc, chord})(0))
+            Assert.Equal(mass.Area, sliced, 6)
+        Next
+    End Sub
+
     ''' <summary>Buoyancy follows the piezo (phreatic) and the MDDL lines above the slice's centroid.</summary>
     <Fact>
     Public Sub PiezoCheckFindsHalfAndFullBuoyancy()

@@ -91,6 +91,27 @@ Public Class AnalyzeTests
         Assert.Contains("Centre X: -23,Y: 14;", text)
     End Sub
 
+    ''' <summary>An analysis that cannot go on, over a zone without a material or without a piezo line, ends and gives the panel back.</summary>
+    <Fact>
+    Public Sub AnalysisThatCannotGoOnEnds()
+        Dim folder As String = NewFolder("Dam6f")
+        RunProgram(ToAnalyzer(folder).Concat({
+                   DoStep(Sub()
+                              ModSpace1.AddLightWeightPolyline(New Double() {-30, -20, -10, -20, -10, 0, -30, 0}).Closed = True
+                              Main.rbDrawDownNormal.Checked = True
+                              Main.chkAutoRun.Checked = True
+                              Press(Main.btnAnalyze)
+                          End Sub),
+                   Answer("Auto Run", "OK"),
+                   DoStep(Sub()
+                              Assert.DoesNotContain("LOWEST", File.ReadAllText(Path.Combine(folder, "1.Output_Drawdown_Normal.txt")))
+                              Drawn(Of Autodesk.AutoCAD.Interop.Common.AcadLWPolyline)("LWPolyline").Single(Function(p) p.ConstantWidth = 0.511).Delete()
+                              Press(Main.btnAnalyze)
+                          End Sub),
+                   Answer("Piezo Line is missing", "OK"),
+                   Function() MessageText() Is Nothing AndAlso Main.pnlAnalyzer.Visible}).ToArray())
+    End Sub
+
     ''' <summary>An earthquake coefficient of 0 gives the normal case's factors; another moves them.</summary>
     <Fact>
     Public Sub EarthquakeCoefficientMovesTheFactors()

@@ -96,4 +96,18 @@ Public Class BodyGeometryTests
                               Assert.True(Main.pnlMaterial.Visible)
                           End Sub))
     End Sub
+
+    ''' <summary>A drawing that cannot be saved in the chosen folder says so, and the next Next asks for a folder again.</summary>
+    <Fact>
+    Public Sub FailedSaveIsShownAndAskedAgain()
+        Dim folder As String = NewFolder("Dam3s")
+        Directory.CreateDirectory(Path.Combine(folder, "Dam3s.dwg"))
+        RunProgram(AddressOf StartTrial, AddressOf BodyGeometryReady,
+                   DoStep(Sub() Press(Main.btnBodySpecNext)),
+                   PickFolder(folder), Answer("Dam3s.dwg", "OK"),
+                   DoStep(Sub()
+                              Assert.False(isSaved)
+                              Assert.True(Main.pnlBodySpec.Visible)
+                          End Sub))
+    End Sub
 End Class

@@ -21,7 +21,7 @@ Public Class MaterialTests
                        Assert.Equal(ACAD_LWEIGHT.acLnWt050, first.Lineweight)
                        CType(ThisDrawing1.HandleToObject(dsMaterials.Materials(2).TxtHandle), AcadEntity).Delete()
                        grid.CurrentCell = grid.Rows(2).Cells(1)
-                       Assert.NotEqual(dsMaterials.Materials(2).TxtHandle, Actxt.Handle)
+                       Assert.Equal(dsMaterials.Materials(2).TxtHandle, Actxt.Handle)
                        Assert.Equal("Body 3", Actxt.TextString)
                        Assert.Equal(dsMaterials.Materials(2).handle, Acpoly.Handle)
                        Assert.Equal({ACAD_LWEIGHT.acLnWt050, ACAD_LWEIGHT.acLnWt050, ACAD_LWEIGHT.acLnWt000}, {Acpoly.Lineweight, Actxt.Lineweight, first.Lineweight})

@@ -14,6 +14,21 @@ Public Class StartTests
                           End Sub))
     End Sub
 
+    ''' <summary>Without APPData.xml the start says so, and the Body Geometry panel is still made ready.</summary>
+    <Fact>
+    Public Sub MissingSettingsAreShownAndTheStartGoesOn()
+        IO.File.Move("APPData.xml", "APPData.xml.away")
+        Try
+            RunProgram(AddressOf StartTrial, Answer("APPData.xml", "OK"), AddressOf BodyGeometryReady,
+                       DoStep(Sub()
+                                  Assert.Equal("", Main.txtIR.Text)
+                                  Assert.Same(dsMaterials, Main.BodySpecBindingSource.DataSource)
+                              End Sub))
+        Finally
+            IO.File.Move("APPData.xml.away", "APPData.xml")
+        End Try
+    End Sub
+
     ''' <summary>Closing the trial dialog answers Refused, and the program ends without AutoCAD.</summary>
     <Fact>
     Public Sub RefusedEndsProgram()
