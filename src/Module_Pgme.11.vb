@@ -143,7 +143,8 @@ Partial Module Module_Pgme
         Reg.Boolean(AcBooleanType.acSubtraction, R)
         Reg2 = Reg
         On Error Resume Next
-        For Each L In Lis2 : L.Delete() : Next
+        ' The edges go with Lis below; the chord is the one piece that is not in it.
+        DLN(0).Delete()
 
         Dim LI1 As AcadLine
         For Each LI1 In Lis
