@@ -62,7 +62,7 @@ Public Class AnalyzeTests
         Return factors
     End Function
 
-    ''' <summary>Job 6: Auto Run for each of the four load cases writes its output file in the drawing's folder.</summary>
+    ''' <summary>Auto Run for each of the four load cases writes its output file in the drawing's folder.</summary>
     <Fact>
     Public Sub EachLoadCaseWritesItsOutputFile()
         Dim folder As String = NewFolder("Dam6")

@@ -7,7 +7,7 @@ Public Class BodyGeometryTests
         Return CType(CType(ThisDrawing1.HandleToObject(CStr(Main.htPolyArray(key))), AcadLWPolyline).Coordinates, Double())
     End Function
 
-    ''' <summary>Job 2: edits redraw the bodies and the water lines; the grid and boxes refuse bad input.</summary>
+    ''' <summary>Edits redraw the bodies and the water lines; the grid and boxes refuse bad input.</summary>
     <Fact>
     Public Sub EditsRedrawBodiesAndWaterLines()
         Dim said As New List(Of String)
@@ -77,7 +77,7 @@ Public Class BodyGeometryTests
         Assert.Equal({False, False, False, False, False, False, True}, results)
     End Sub
 
-    ''' <summary>Job 3: Next saves the drawing in the chosen folder, cuts the zones and lists them.</summary>
+    ''' <summary>Next saves the drawing in the chosen folder, cuts the zones and lists them.</summary>
     <Fact>
     Public Sub NextCutsZonesAndListsMaterials()
         Dim folder As String = NewFolder("Dam1")

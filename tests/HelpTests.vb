@@ -1,7 +1,7 @@
 Imports System.IO
 
 Public Class HelpTests
-    ''' <summary>Job 10: Help > About shows the settings' texts; Help > Contents has help.chm beside the program.</summary>
+    ''' <summary>Help > About shows the settings' texts; Help > Contents has help.chm beside the program.</summary>
     <Fact>
     Public Sub AboutShowsTheProductAndHelpFileLiesBesideTheProgram()
         Dim labels As String = Nothing

@@ -1,7 +1,7 @@
 Imports System.IO
 
 Public Class InitialValuesTests
-    ''' <summary>Job 5: the boxes filter keys and normalise on leaving; Save Settings writes APPData.xml for the next start.</summary>
+    ''' <summary>The boxes filter keys and normalise on leaving; Save Settings writes APPData.xml for the next start.</summary>
     <Fact>
     Public Sub SaveSettingsWritesTheValuesForTheNextStart()
         Dim saved As String = File.ReadAllText("APPData.xml")

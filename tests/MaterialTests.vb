@@ -8,7 +8,7 @@ Public Class MaterialTests
         Return String.Join(",", values(1)(0), values(1)(1), values(1)(2), values(2))
     End Function
 
-    ''' <summary>Job 4: select, edit, Refresh, Next and Back on the Material panel.</summary>
+    ''' <summary>Select, edit, Refresh, Next and Back on the Material panel.</summary>
     <Fact>
     Public Sub MaterialPanelEditsZonesAndRedrawsOnBack()
         Dim grid As DataGridView = Nothing
@@ -55,7 +55,7 @@ Public Class MaterialTests
                    End Sub)}).ToArray())
     End Sub
 
-    ''' <summary>Job 8: Settings > Parameters labels a zone drawn by hand and names each open line.</summary>
+    ''' <summary>Settings > Parameters labels a zone drawn by hand and names each open line.</summary>
     <Fact>
     Public Sub ParametersLabelsNewZonesAndNamesOpenLines()
         Dim said As New List(Of String)
@@ -72,7 +72,7 @@ Public Class MaterialTests
                    End Sub)}).ToArray())
     End Sub
 
-    ''' <summary>Job 9: Kg and kN scale every material in the grid and in its zone's xdata, both ways.</summary>
+    ''' <summary>Kg and kN scale every material in the grid and in its zone's xdata, both ways.</summary>
     <Fact>
     Public Sub UnitsScaleMaterialsAndTheirXData()
         Dim zone As AcadEntity = Nothing
@@ -89,7 +89,7 @@ Public Class MaterialTests
                    End Sub)}).ToArray())
     End Sub
 
-    ''' <summary>Job 11: Project > Quit saves the drawing and quits the AutoCAD stand-in.</summary>
+    ''' <summary>Project > Quit saves the drawing and quits the AutoCAD stand-in.</summary>
     <Fact>
     Public Sub QuitSavesTheDrawingAndQuitsAutoCAD()
         Dim folder As String = NewFolder("Dam11")

@@ -1,7 +1,7 @@
 Imports Autodesk.AutoCAD.Interop.Common
 
 Public Class StartTests
-    ''' <summary>Job 1: Trial lets the program on; the worker draws the water lines and the bodies.</summary>
+    ''' <summary>Trial lets the program on; the worker draws the water lines and the bodies.</summary>
     <Fact>
     Public Sub TrialReachesBodyGeometryWithNextEnabled()
         RunProgram(AddressOf StartTrial, AddressOf BodyGeometryReady,

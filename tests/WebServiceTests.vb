@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Threading
 Imports SlopeAnaly.WebService
 
-''' <summary>Job 12: the program's SOAP clients over HTTP against the stand-in service on loopback.</summary>
+''' <summary>The program's SOAP clients over HTTP against the stand-in service on loopback.</summary>
 Public Class WebServiceTests
     Implements IDisposable
     Private Const Port As Integer = 18731
