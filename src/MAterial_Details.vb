@@ -16,10 +16,8 @@ Public Class MAterial_Details
     End Sub
 
     Private Sub MaterialsDataGridView_RowLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
-        Dim xAcpoly As AcadEntity = Acpoly
         ' Writing on row leave carries that row's edits to the outline.
-        SetXdataa(xAcpoly, materialRow.Name, materialRow.Density, materialRow.Cee, materialRow.Phi)
-        Acpoly = xAcpoly
+        SetXdataa(Acpoly, materialRow.Name, materialRow.Density, materialRow.Cee, materialRow.Phi)
     End Sub
 
     ''' <summary>

@@ -63,7 +63,6 @@ Partial Friend Class MelneraForm
 
     Private Sub bgAutoCAD_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgAutoCAD.DoWork
         Dim OpeningAcad As Boolean = False
-        Dim ex As Exception
         ' Retries creating AutoCAD until it succeeds or the user picks Cancel. Clearing the flag
         ' after success is what ends the loop.
         Do
@@ -73,9 +72,8 @@ Partial Friend Class MelneraForm
                 Acad_Appln.Application.Visible = True
                 ThisDrawing1 = Acad_Appln.ActiveDocument
                 OpeningAcad = False
-            Catch ex
-                Dim result As Boolean = XMessageBox.Show("System resources are not sufficient to open AutoCAD." + Environment.NewLine() + "Suggest close some of your opened applications and retry or restart your system to fix the problem.", AT, XMessageBoxButtons.RetryCancel, XMessageBoxIcon.Error) = Windows.Forms.DialogResult.Retry
-                If result = True Then
+            Catch ex As Exception
+                If XMessageBox.Show("System resources are not sufficient to open AutoCAD." + Environment.NewLine() + "Suggest close some of your opened applications and retry or restart your system to fix the problem.", AT, XMessageBoxButtons.RetryCancel, XMessageBoxIcon.Error) = Windows.Forms.DialogResult.Retry Then
                     OpeningAcad = True
                 Else
                     OpeningAcad = False

@@ -85,7 +85,6 @@ Partial Friend Class MelneraForm
     Private Sub mnuHelpContents_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem11.Click
         Try
             Dim strHelpFileName As String
-            strHelpFileName = Application.ExecutablePath
             ' help.chm is looked up beside the executable that hosts this process.
             strHelpFileName = Application.ExecutablePath.Substring(0, Application.ExecutablePath.LastIndexOf("\") + 1) & "help.chm"
 

@@ -134,7 +134,6 @@ Partial Module Module_Pgme
 				End If
 				centri = CShort(centri + 3)
 			Next j
-			k = 3
 			' Resetting centri makes every pass start again at the first point.
 			centri = 0
 

@@ -67,7 +67,6 @@ Partial Module Module_Pgme
         ' is subtracted from the line's angle. For example, a line angle of 5.236 rad (300°) gives
         ' about 0.524 rad (30°). Surface points right of the locus give positive values and points
         ' left give negative ones.
-        Theta = Theta
 
 
     End Sub 'Find the X distance between the Centroid and the Circle Centre, and its corresponding Angle'

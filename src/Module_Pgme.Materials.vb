@@ -19,25 +19,13 @@ Partial Module Module_Pgme
 
         Dim RNewL As AcadEntity
         ThisDrawing1.Application.WindowState = AcWindowState.acMax
-        Dim ElevationSoilPoint As Double
-        Dim ElevationSoilPointF As Double
-        Dim MaterialDataList() As Object
         Dim selSet As AcadSelectionSet
         Dim ent As AcadLWPolyline
         Dim FilterType(0) As Short
         Dim FilterData(0) As Object
-        Dim tagExport As Boolean = True
-        Dim SelectionSetExport As AcadSelectionSet
-        Dim entExportCount As Integer
-        Dim entExport As AcadEntity
         Dim Content As String
-        Dim Centroid() As Double
         Dim regBodyTemp As AcadRegion
-        Dim RegExtentsE() As Double
-        Dim Centroid1 As Double
-        Dim RegExtents() As Double
         Dim cursorText As AcadText
-        Dim handleString2 As String
 
 
         ' This repeats until an LWPolyline is picked. A cancelled or empty pick throws and also
@@ -184,34 +172,17 @@ Partial Module Module_Pgme
 
         Next
 
-        tagExport = False
-
     End Sub
 
     Sub ViewProperties(ByRef x)
         ThisDrawing1.Application.WindowState = AcWindowState.acMax
 
-        Dim MatRow As Material.MaterialsRow
-        Dim ElevationSoilPoint As Double
-        Dim ElevationSoilPointF As Double
-        Dim MaterialDataList() As Object
         Dim selSet As AcadSelectionSet
         Dim ent As AcadLWPolyline
         Dim FilterType(0) As Short
         Dim FilterData(0) As Object
-        Dim tagLineExport As Boolean
-        Dim tagRegExport As Boolean
-        Dim SelectionSetExport As AcadSelectionSet
-        Dim entExportCount As Integer
-        Dim entExport As AcadEntity
-        Dim Content As String
-        Dim Centroid() As Double
         Dim regBodyTemp As AcadRegion
-        Dim RegExtentsE() As Double
-        Dim Centroid1 As Double
-        Dim RegExtents() As Double
         Dim cursorText As AcadText
-        Dim handleString2 As String
 
         FilterType(0) = 0
         FilterData(0) = "LWPolyline"
@@ -224,8 +195,6 @@ Partial Module Module_Pgme
         selSet.Select(AcSelect.acSelectionSetAll, , , FilterType, FilterData)
         ' Set the properties of the lines
 
-        tagLineExport = False
-        tagRegExport = False
         Dim i As Integer = 0
         ' Unlike ReadMaterialSFromACAD, this does not clear the table, and it only adds bodies
         ' that have no xdata.
@@ -289,28 +258,13 @@ Partial Module Module_Pgme
     Sub refreshMaterials()
 
 
-        Dim MatRow As Material.MaterialsRow
-        Dim ElevationSoilPoint As Double
-        Dim ElevationSoilPointF As Double
-        Dim MaterialDataList() As Object
         Dim selSet As AcadSelectionSet
         Dim ent As AcadLWPolyline
         Dim FilterType(0) As Short
         Dim FilterData(0) As Object
         ThisDrawing1.Application.WindowState = AcWindowState.acMax
-        Dim tagLineExport As Boolean
-        Dim tagRegExport As Boolean
-        Dim SelectionSetExport As AcadSelectionSet
-        Dim entExportCount As Integer
-        Dim entExport As AcadEntity
-        Dim Content As String
-        Dim Centroid() As Double
         Dim regMaterials As AcadRegion
-        Dim RegExtentsE() As Double
-        Dim Centroid1 As Double
-        Dim RegExtents() As Double
         Dim cursorText As AcadText
-        Dim handleString2 As String
 
         FilterType(0) = 0
         FilterData(0) = "LWPolyline"
@@ -323,8 +277,6 @@ Partial Module Module_Pgme
         selSet.Select(AcSelect.acSelectionSetAll, , , FilterType, FilterData)
         ' Set the properties of the lines
 
-        tagLineExport = False
-        tagRegExport = False
         Dim i As Integer = 0
         ' Only closed polylines without xdata are labelled here, with taller 0.4 text. The
         ' numbering starts again at 1 on every call.

@@ -274,9 +274,6 @@ Partial Module Module_Pgme
 
         filterData(0) = dataValue1
 
-        Dim SelSetFilterType, SelSetFilterData
-        SelSetFilterType = filterType
-        SelSetFilterData = filterData
         ' Polygon selection only finds objects visible on screen.
         ThisDrawing1.Application.ZoomExtents()
         On Error Resume Next
@@ -284,7 +281,7 @@ Partial Module Module_Pgme
         ThisDrawing1.SelectionSets.Item(SelSet1Name).Delete()
         SelSet1 = ThisDrawing1.SelectionSets.Add(SelSet1Name)
 
-        SelSet1.SelectByPolygon(mode1, PLCoordinates, SelSetFilterType, SelSetFilterData)
+        SelSet1.SelectByPolygon(mode1, PLCoordinates, filterType, filterData)
         On Error GoTo ErrorHandler
         If SelSet1.Count = 0 Then
             MsgBox(dataValue1 + " Objects in the select_entities_Multiple are none.")

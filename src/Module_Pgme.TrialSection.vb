@@ -31,8 +31,6 @@ Partial Module Module_Pgme
             Else
                 If lay1.LayerOn = False Then lay1.LayerOn = True
                 'Set the filter criteria
-                code(0) = 0
-                data(0) = New Object
                 ' Group code 8 filters by layer name, so the selection set holds only this layer's
                 ' objects.
                 code(0) = 8
