@@ -13,22 +13,22 @@ Partial Module Module_Pgme
 		' BP1 holds flat x,y,z triples, so an upper bound of 5 means exactly two points. They are
 		' ordered here by x without calling Sorting.
 		If UBound(BP1) = 5 Then
-			If BP1((0)) < BP1((3)) Then
-				IntSecPt1(0) = CDbl(BP1((0)))
-				IntSecPt1(1) = CDbl(BP1((1)))
-				IntSecPt1(2) = CDbl(BP1((2)))
+			If BP1(0) < BP1(3) Then
+				IntSecPt1(0) = BP1(0)
+				IntSecPt1(1) = BP1(1)
+				IntSecPt1(2) = BP1(2)
 
-				IntSecPt2(0) = CDbl(BP1((3)))
-				IntSecPt2(1) = CDbl(BP1((4)))
-				IntSecPt2(2) = CDbl(BP1((5)))
+				IntSecPt2(0) = BP1(3)
+				IntSecPt2(1) = BP1(4)
+				IntSecPt2(2) = BP1(5)
 			Else
-				IntSecPt1(0) = CDbl(BP1((3)))
-				IntSecPt1(1) = CDbl(BP1((4)))
-				IntSecPt1(2) = CDbl(BP1((5)))
+				IntSecPt1(0) = BP1(3)
+				IntSecPt1(1) = BP1(4)
+				IntSecPt1(2) = BP1(5)
 
-				IntSecPt2(0) = CDbl(BP1((0)))
-				IntSecPt2(1) = CDbl(BP1((1)))
-				IntSecPt2(2) = CDbl(BP1((2)))
+				IntSecPt2(0) = BP1(0)
+				IntSecPt2(1) = BP1(1)
+				IntSecPt2(2) = BP1(2)
 			End If
 
 			DrawArc(ArcRightLineANGLE, ArcLeftLineANGLE, IntSecPt1, IntSecPt2)
@@ -44,13 +44,13 @@ Partial Module Module_Pgme
 			' With one point or none, nothing is drawn and Arc2Length keeps its previous value.
 			If UBound(BP1) > 2 Then
 
-				IntSecPt1(0) = CDbl(BP1(0))
-				IntSecPt1(1) = CDbl(BP1(1))
-				IntSecPt1(2) = CDbl(BP1(2))
+				IntSecPt1(0) = BP1(0)
+				IntSecPt1(1) = BP1(1)
+				IntSecPt1(2) = BP1(2)
 
-				IntSecPt2(0) = CDbl(BP1(3))
-				IntSecPt2(1) = CDbl(BP1(4))
-				IntSecPt2(2) = CDbl(BP1(5))
+				IntSecPt2(0) = BP1(3)
+				IntSecPt2(1) = BP1(4)
+				IntSecPt2(2) = BP1(5)
 
 				DrawArc(ArcRightLineANGLE, ArcLeftLineANGLE, IntSecPt1, IntSecPt2)
 
@@ -59,21 +59,21 @@ Partial Module Module_Pgme
 				' With four points (bound 11) the second arc spans points 2 and 3. With three
 				' points (bound 8) it spans points 1 and 2, sharing the middle point.
 				If UBound(BP1) = 11 Then
-					IntSecPt1(0) = CDbl(BP1(6))
-					IntSecPt1(1) = CDbl(BP1(7))
-					IntSecPt1(2) = CDbl(BP1(8))
+					IntSecPt1(0) = BP1(6)
+					IntSecPt1(1) = BP1(7)
+					IntSecPt1(2) = BP1(8)
 
-					IntSecPt2(0) = CDbl(BP1(9))
-					IntSecPt2(1) = CDbl(BP1(10))
-					IntSecPt2(2) = CDbl(BP1(11))
+					IntSecPt2(0) = BP1(9)
+					IntSecPt2(1) = BP1(10)
+					IntSecPt2(2) = BP1(11)
 				ElseIf UBound(BP1) = 8 Then
-					IntSecPt1(0) = CDbl(BP1(3))
-					IntSecPt1(1) = CDbl(BP1(4))
-					IntSecPt1(2) = CDbl(BP1(5))
+					IntSecPt1(0) = BP1(3)
+					IntSecPt1(1) = BP1(4)
+					IntSecPt1(2) = BP1(5)
 
-					IntSecPt2(0) = CDbl(BP1(6))
-					IntSecPt2(1) = CDbl(BP1(7))
-					IntSecPt2(2) = CDbl(BP1(8))
+					IntSecPt2(0) = BP1(6)
+					IntSecPt2(1) = BP1(7)
+					IntSecPt2(2) = BP1(8)
 				End If
 
 				DrawArc(ArcRightLineANGLE, ArcLeftLineANGLE, IntSecPt1, IntSecPt2)
@@ -115,15 +115,15 @@ Partial Module Module_Pgme
 
 		Dim centri As Short
 
-		For i = 0 To CShort(UBound(BP1) / 3 - 2)
-			For j = 0 To CShort(UBound(BP1) / 3 - 2)
-				k = CShort(centri + 3)
+		For i = 0 To UBound(BP1) / 3 - 2
+			For j = 0 To UBound(BP1) / 3 - 2
+				k = centri + 3
 				' Only x is compared, but all three coordinates are swapped so each point stays
 				' whole.
 				If BP1(centri) > BP1(k) Then
-					ylengths(0) = CDbl(BP1(centri))
-					ylengths(1) = CDbl(BP1(centri + 1))
-					ylengths(2) = CDbl(BP1(centri + 2))
+					ylengths(0) = BP1(centri)
+					ylengths(1) = BP1(centri + 1)
+					ylengths(2) = BP1(centri + 2)
 					BP1(centri) = BP1(k)
 					BP1(centri + 1) = BP1(k + 1)
 					BP1(centri + 2) = BP1(k + 2)
@@ -132,7 +132,7 @@ Partial Module Module_Pgme
 					BP1(k + 2) = ylengths(2)
 
 				End If
-				centri = CShort(centri + 3)
+				centri = centri + 3
 			Next j
 			' Resetting centri makes every pass start again at the first point.
 			centri = 0
