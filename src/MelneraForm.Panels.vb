@@ -155,9 +155,9 @@ Partial Friend Class MelneraForm
                     path = path & "\"
 
 
-                    Dim savanameTemp As String = path & Drawingname & ".dwg"
+                    Dim drawingPath As String = path & Drawingname & ".dwg"
                     Dim fi As FileInfo
-                    fi = New FileInfo(savanameTemp)
+                    fi = New FileInfo(drawingPath)
                     If fi.Exists Then
                         If XMessageBox.Show("File already exists!" + ControlChars.NewLine + "Do you want to replace it?", AT, XMessageBoxButtons.YesNo, XMessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
                             Try
@@ -167,7 +167,7 @@ Partial Friend Class MelneraForm
                                 Exit Sub
                             End Try
 
-                            XMessageBox.Show("Note that your file is saved at:" & ControlChars.NewLine & savanameTemp & ControlChars.NewLine & "And all out files shall be stored at this location.", AT, XMessageBoxButtons.OK, XMessageBoxIcon.Information)
+                            XMessageBox.Show("Note that your file is saved at:" & ControlChars.NewLine & drawingPath & ControlChars.NewLine & "And all out files shall be stored at this location.", AT, XMessageBoxButtons.OK, XMessageBoxIcon.Information)
 
                         Else
                             Exit Sub
@@ -177,7 +177,7 @@ Partial Friend Class MelneraForm
                     ' An error from SaveAs is shown and isSaved stays unset, so the prompt is shown
                     ' again.
                     Try
-                        ThisDrawing1.SaveAs(savanameTemp)
+                        ThisDrawing1.SaveAs(drawingPath)
                     Catch ex As Exception
                         XMessageBox.Show(ex.Message, AT, XMessageBoxButtons.OK, XMessageBoxIcon.Error)
                         Exit Sub
@@ -291,15 +291,15 @@ Partial Friend Class MelneraForm
             Catch ex As Exception
 
                 Dim pt1(2) As Double
-                Dim pt122(1) As Double
+                Dim regionCentroid(1) As Double
 
-                Dim tmpRegg As AcadRegion
-                ConvertPolylineToRegion(Acpoly, tmpRegg)
-                pt122 = tmpRegg.Centroid
-                pt1(0) = pt122(0)
-                pt1(1) = pt122(1)
+                Dim regBodyTemp As AcadRegion
+                ConvertPolylineToRegion(Acpoly, regBodyTemp)
+                regionCentroid = regBodyTemp.Centroid
+                pt1(0) = regionCentroid(0)
+                pt1(1) = regionCentroid(1)
                 pt1(2) = 0.0
-                tmpRegg.Delete()
+                regBodyTemp.Delete()
                 Actxt = ThisDrawing1.ModelSpace.AddText(materialRow.Name, pt1, 0.3)
                 materialRow.TxtHandle = Actxt.Handle
 

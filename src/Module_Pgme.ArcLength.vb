@@ -108,7 +108,7 @@ Partial Module Module_Pgme
 	End Sub
 
 	Public Sub Sorting(ByRef x As Short) 'start and end of difference formula
-		Dim ylengths(2) As Double
+		Dim heldPoint(2) As Double
 		Dim i As Short
 		Dim j As Short
 		Dim k As Short
@@ -121,15 +121,15 @@ Partial Module Module_Pgme
 				' Only x is compared, but all three coordinates are swapped so each point stays
 				' whole.
 				If BP1(centri) > BP1(k) Then
-					ylengths(0) = BP1(centri)
-					ylengths(1) = BP1(centri + 1)
-					ylengths(2) = BP1(centri + 2)
+					heldPoint(0) = BP1(centri)
+					heldPoint(1) = BP1(centri + 1)
+					heldPoint(2) = BP1(centri + 2)
 					BP1(centri) = BP1(k)
 					BP1(centri + 1) = BP1(k + 1)
 					BP1(centri + 2) = BP1(k + 2)
-					BP1(k) = ylengths(0)
-					BP1(k + 1) = ylengths(1)
-					BP1(k + 2) = ylengths(2)
+					BP1(k) = heldPoint(0)
+					BP1(k + 1) = heldPoint(1)
+					BP1(k + 2) = heldPoint(2)
 
 				End If
 				centri = centri + 3

@@ -5,7 +5,7 @@ Imports Autodesk.AutoCAD.Interop.Common
 Partial Module Module_Pgme
 
     Public Sub DivideRegionInTwoParts(ByVal Flag As Boolean, ByVal LWN As AcadLWPolyline, ByRef Reg As AcadRegion, ByRef Reg1 As Object, ByRef Reg2 As Object)
-        Dim i As Object
+        Dim startPt As Object
         Dim Int As Object
         Dim P1() As Double, P2() As Double
         Dim k As Integer
@@ -14,7 +14,7 @@ Partial Module Module_Pgme
         Dim PinLine1 As Object
         Dim LowerPart1() As AcadLine, LowerPart2() As AcadLine
         Dim kk As Integer, kk2 As Integer
-        Dim l As Object, Line2 As AcadLine
+        Dim endPt As Object, Line2 As AcadLine
         Dim Ent As Object
         ReDim PInt2(2), PInt(2), P1(2), P2(2)
         ' Only the first two vertices are used, with Z set to 0.
@@ -27,17 +27,17 @@ Partial Module Module_Pgme
         If UBound(PinLine1) = 5 Then
             a = Reg.Explode
             For k = 0 To UBound(a)
-                i = a(k).startPoint
-                l = a(k).endPoint
+                startPt = a(k).startPoint
+                endPt = a(k).endPoint
                 ' An edge with either endpoint below the second vertex's Y is treated as lower;
                 ' all other edges go whole to part 2.
-                If i(1) < P2(1) Or l(1) < P2(1) Then
+                If startPt(1) < P2(1) Or endPt(1) < P2(1) Then
                     Int = Line1.IntersectWith(a(k), AcExtendOption.acExtendNone)
                     If UBound(Int) = -1 Then
                         If Not Flag Then
                             ' Flag decides whether lower edges that are not crossed join part 1
                             ' when they start left of the cut (False) or right of it (True).
-                            If i(0) <= P2(0) Or i(0) <= P1(0) Then
+                            If startPt(0) <= P2(0) Or startPt(0) <= P1(0) Then
                                 ' Each ReDim keeps one spare slot at the end, which the closing
                                 ' cut line fills afterwards.
                                 ReDim Preserve LowerPart1(kk + 1)
@@ -49,7 +49,7 @@ Partial Module Module_Pgme
                                 kk2 = kk2 + 1
                             End If
                         Else
-                            If i(0) >= P2(0) Or i(0) >= P1(0) Then
+                            If startPt(0) >= P2(0) Or startPt(0) >= P1(0) Then
                                 ReDim Preserve LowerPart1(kk + 1)
                                 LowerPart1(kk) = a(k)
                                 kk = kk + 1
@@ -62,25 +62,25 @@ Partial Module Module_Pgme
                     Else
                         ' The piece from the lower endpoint to the crossing always goes to part 1,
                         ' whichever end the edge starts at.
-                        If i(1) < l(1) Then
+                        If startPt(1) < endPt(1) Then
                             PInt(0) = Int(0) : PInt(1) = Int(1) : PInt(2) = Int(2)
-                            Line2 = ThisDrawing1.ModelSpace.AddLine(i, PInt)
+                            Line2 = ThisDrawing1.ModelSpace.AddLine(startPt, PInt)
                             ReDim Preserve LowerPart1(kk + 1)
                             LowerPart1(kk) = Line2
                             kk = kk + 1
                             ReDim Preserve LowerPart2(kk2 + 1)
-                            Line2 = ThisDrawing1.ModelSpace.AddLine(PInt, l)
+                            Line2 = ThisDrawing1.ModelSpace.AddLine(PInt, endPt)
                             LowerPart2(kk2) = Line2
                             kk2 = kk2 + 1
                             a(k).Delete()
                         Else
                             PInt2(0) = Int(0) : PInt2(1) = Int(1) : PInt2(2) = Int(2)
-                            Line2 = ThisDrawing1.ModelSpace.AddLine(PInt2, l)
+                            Line2 = ThisDrawing1.ModelSpace.AddLine(PInt2, endPt)
                             ReDim Preserve LowerPart1(kk + 1)
                             LowerPart1(kk) = Line2
                             kk = kk + 1
                             ReDim Preserve LowerPart2(kk2 + 1)
-                            Line2 = ThisDrawing1.ModelSpace.AddLine(i, PInt2)
+                            Line2 = ThisDrawing1.ModelSpace.AddLine(startPt, PInt2)
                             LowerPart2(kk2) = Line2
                             kk2 = kk2 + 1
                             a(k).Delete()
@@ -92,10 +92,10 @@ Partial Module Module_Pgme
                     kk2 = kk2 + 1
                 End If
             Next
-            ' The i and l arrays are reused as buffers for the cut's two crossing points.
-            i(0) = PinLine1(0) : i(1) = PinLine1(1) : i(2) = PinLine1(2)
-            l(0) = PinLine1(3) : l(1) = PinLine1(4) : l(2) = PinLine1(5)
-            Line2 = ThisDrawing1.ModelSpace.AddLine(i, l)
+            ' The startPt and endPt arrays are reused as buffers for the cut's two crossing points.
+            startPt(0) = PinLine1(0) : startPt(1) = PinLine1(1) : startPt(2) = PinLine1(2)
+            endPt(0) = PinLine1(3) : endPt(1) = PinLine1(4) : endPt(2) = PinLine1(5)
+            Line2 = ThisDrawing1.ModelSpace.AddLine(startPt, endPt)
             ' A copy is used so that each region gets its own closing edge.
             LowerPart1(kk) = Line2.Copy
             LowerPart2(kk2) = Line2

@@ -17,7 +17,7 @@ Partial Module Module_Pgme
 
     Sub ReadMaterialSFromACAD()
 
-        Dim RNewL As AcadEntity
+        Dim pickedEntity As AcadEntity
         ThisDrawing1.Application.WindowState = AcWindowState.acMax
         Dim selSet As AcadSelectionSet
         Dim ent As AcadLWPolyline
@@ -34,15 +34,15 @@ Partial Module Module_Pgme
             Try
                 XMessageBox.Show("Select Piezo Line on Drawing", AT, XMessageBoxButtons.OK, XMessageBoxIcon.Information)
 
-                ThisDrawing1.Utility.GetEntity(RNewL, Nothing, "Se lect Piezo Line on Drawing")
-                Content = RNewL.ObjectName
+                ThisDrawing1.Utility.GetEntity(pickedEntity, Nothing, "Se lect Piezo Line on Drawing")
+                Content = pickedEntity.ObjectName
             Catch ex As Exception
                 Content = "Nothing"
             End Try
 
         Loop While Content <> "AcDbPolyline"
 
-        PiezoLine = RNewL
+        PiezoLine = pickedEntity
 
         ' The 0.511 width marks the phreatic line, and ViewProperties checks for exactly this
         ' width. Change both places together.
@@ -51,15 +51,15 @@ Partial Module Module_Pgme
         Do
             Try
                 XMessageBox.Show("Select Minimum Draw Down Level Line on Drawing", AT, XMessageBoxButtons.OK, XMessageBoxIcon.Information)
-                ThisDrawing1.Utility.GetEntity(RNewL, Nothing, "Select Minimum Draw Down Level Line on Drawing")
-                Content = RNewL.ObjectName
+                ThisDrawing1.Utility.GetEntity(pickedEntity, Nothing, "Select Minimum Draw Down Level Line on Drawing")
+                Content = pickedEntity.ObjectName
             Catch ex As Exception
                 Content = "Nothing"
             End Try
 
         Loop While Content <> "AcDbPolyline"
 
-        MDDL_TWLLine = RNewL
+        MDDL_TWLLine = pickedEntity
 
         ' ViewProperties never checks for 0.711. Any open polyline whose width is not 0.511 is
         ' reported as MDDL/TWL.
@@ -108,13 +108,13 @@ Partial Module Module_Pgme
                 ' Set the value of the text string
 
                 Dim center(2) As Double
-                Dim CenterLine(1) As Double
+                Dim regionCentroid(1) As Double
                 ' A temporary region supplies the centroid for the label and is deleted so it does
                 ' not stay in the drawing. AddText needs a 3D point, so z is set to 0.
                 ConvertPolylineToRegion(ent, regBodyTemp)
-                CenterLine = regBodyTemp.Centroid
-                center(0) = CenterLine(0)
-                center(1) = CenterLine(1)
+                regionCentroid = regBodyTemp.Centroid
+                center(0) = regionCentroid(0)
+                center(1) = regionCentroid(1)
                 center(2) = 0
                 regBodyTemp.Delete()
 
@@ -141,15 +141,15 @@ Partial Module Module_Pgme
                     ' just added is removed, the body gets a new name and the default values, and
                     ' SetXdataa overwrites its xdata.
                     Try
-                        Dim Nama As String = "UnnamedBody"
+                        Dim MaterialName As String = "UnnamedBody"
                         Try
-                            Nama = xdataOut(2)
+                            MaterialName = xdataOut(2)
                         Catch ex As Exception
 
                         End Try
-                        cursorText = ThisDrawing1.ModelSpace.AddText(Nama, center, 0.3)
+                        cursorText = ThisDrawing1.ModelSpace.AddText(MaterialName, center, 0.3)
                         ' Set the handle of the text
-                        dsMaterials.Materials.AddMaterialsRow(Nama, ent.Handle, cursorText.Handle, xdataOut(1)(0), xdataOut(1)(1), xdataOut(1)(2))
+                        dsMaterials.Materials.AddMaterialsRow(MaterialName, ent.Handle, cursorText.Handle, xdataOut(1)(0), xdataOut(1)(1), xdataOut(1)(2))
                     Catch exx As Exception
                         cursorText.Delete()
                         i += 1
@@ -211,11 +211,11 @@ Partial Module Module_Pgme
                 ' Set the value of the text string
 
                 Dim center(2) As Double
-                Dim CenterLine(1) As Double
+                Dim regionCentroid(1) As Double
                 ConvertPolylineToRegion(ent, regBodyTemp)
-                CenterLine = regBodyTemp.Centroid
-                center(0) = CenterLine(0)
-                center(1) = CenterLine(1)
+                regionCentroid = regBodyTemp.Centroid
+                center(0) = regionCentroid(0)
+                center(1) = regionCentroid(1)
                 center(2) = 0
                 regBodyTemp.Delete()
 
@@ -294,11 +294,11 @@ Partial Module Module_Pgme
                 ' Set the value of the text string
 
                 Dim center(2) As Double
-                Dim CenterLine(1) As Double
+                Dim regionCentroid(1) As Double
                 ConvertPolylineToRegion(ent, regMaterials)
-                CenterLine = regMaterials.Centroid
-                center(0) = CenterLine(0)
-                center(1) = CenterLine(1)
+                regionCentroid = regMaterials.Centroid
+                center(0) = regionCentroid(0)
+                center(1) = regionCentroid(1)
                 center(2) = 0
                 regMaterials.Delete()
 

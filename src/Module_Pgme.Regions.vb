@@ -53,7 +53,7 @@ Partial Module Module_Pgme
         Lis11 = Reg.Explode
         Dim rep As Object
         Dim h As Integer
-        Dim a, a1 As Object
+        Dim startPt, endPt As Object
         For Each rep In Lis11
             ReDim Preserve Lis(k)
             Lis(k) = Lis11(k)
@@ -79,12 +79,12 @@ Partial Module Module_Pgme
                 Dim L1 As AcadLine
                 Dim L2 As AcadLine
 
-                a = Lis11(k).startPoint
-                a1 = Lis11(k).endPoint
+                startPt = Lis11(k).startPoint
+                endPt = Lis11(k).endPoint
 
 
-                L1 = ThisDrawing1.ModelSpace.AddLine(a, Pt1)
-                L2 = ThisDrawing1.ModelSpace.AddLine(Pt1, a1)
+                L1 = ThisDrawing1.ModelSpace.AddLine(startPt, Pt1)
+                L2 = ThisDrawing1.ModelSpace.AddLine(Pt1, endPt)
 
                 Lis11(k).Delete()
                 Lis(k) = L1
@@ -104,16 +104,16 @@ Partial Module Module_Pgme
         SelectEntities_Multiple(LWPl, SelSet2, "SELSET", 6, "Line")
         LWPl.Delete()
 
-        ' a and a1 are reused as point arrays to build the chord between the two crossing points.
-        a(0) = Lis1(0)
-        a(1) = Lis1(1)
-        a(2) = Lis1(2)
-        a1(0) = Lis1(3)
-        a1(1) = Lis1(4)
-        a1(2) = Lis1(5)
+        ' startPt and endPt are reused as point arrays to build the chord between the two crossing points.
+        startPt(0) = Lis1(0)
+        startPt(1) = Lis1(1)
+        startPt(2) = Lis1(2)
+        endPt(0) = Lis1(3)
+        endPt(1) = Lis1(4)
+        endPt(2) = Lis1(5)
 
 
-        L = ThisDrawing1.ModelSpace.AddLine(a, a1)
+        L = ThisDrawing1.ModelSpace.AddLine(startPt, endPt)
 
 
         Dim DLN(0) As AcadEntity

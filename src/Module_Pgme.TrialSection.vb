@@ -62,7 +62,7 @@ Partial Module Module_Pgme
         Dim ln1 As AcadLWPolyline
         Dim Level1 As Material.LevelsRow
         Dim ThisSpec As Material.BodySpecRow
-        Dim firstpt, secondpt As AcadLWPolyline
+        Dim phreaticLine, drawdownLine As AcadLWPolyline
         Dim tempBL As AcadLWPolyline
         Dim Poly0 As AcadLWPolyline
         Dim Int1 As Object
@@ -285,11 +285,11 @@ Partial Module Module_Pgme
         Ptss(5) = Int1(1)
         Ptss(6) = LinPoly(2).Coordinate(1)(0)
         Ptss(7) = LinPoly(2).Coordinate(1)(1)
-        firstpt = ThisDrawing1.ModelSpace.AddLightWeightPolyline(Ptss)
-        firstpt.Lineweight = ACAD_LWEIGHT.acLnWt053
-        firstpt.color = 5
-        firstpt.ConstantWidth = 0.511
-        Call DrawOrder(firstpt)
+        phreaticLine = ThisDrawing1.ModelSpace.AddLightWeightPolyline(Ptss)
+        phreaticLine.Lineweight = ACAD_LWEIGHT.acLnWt053
+        phreaticLine.color = 5
+        phreaticLine.ConstantWidth = 0.511
+        Call DrawOrder(phreaticLine)
 
         ' The second water line follows the same path, starting from the MDDL line and using
         ' BdLine(1).
@@ -303,11 +303,11 @@ Partial Module Module_Pgme
         Ptss(5) = Int1(1)
         Ptss(6) = LinPoly(2).Coordinate(1)(0)
         Ptss(7) = LinPoly(2).Coordinate(1)(1)
-        secondpt = ThisDrawing1.ModelSpace.AddLightWeightPolyline(Ptss)
-        secondpt.Lineweight = ACAD_LWEIGHT.acLnWt053
-        secondpt.color = 5
-        secondpt.ConstantWidth = 0.711
-        Call DrawOrder(secondpt)
+        drawdownLine = ThisDrawing1.ModelSpace.AddLightWeightPolyline(Ptss)
+        drawdownLine.Lineweight = ACAD_LWEIGHT.acLnWt053
+        drawdownLine.color = 5
+        drawdownLine.ConstantWidth = 0.711
+        Call DrawOrder(drawdownLine)
 
         ' The drawing is refreshed before the construction lines and the top-layer region are
         ' deleted.
