@@ -115,7 +115,7 @@ Partial Friend Class MelneraForm
         pts(3) = CLPt(1) - (Val(txtTBL.Text) - Val(txtFRL.Text))
         Dim pline As AcadLWPolyline = ThisDrawing1.ModelSpace.AddLightWeightPolyline(pts)
 
-        pline.color = 5
+        pline.color = ACAD_COLOR.acBlue
         pline.ConstantWidth = 0.511
         ' The handles are stored under level names so the lines can be found again later.
         htWaterLines.Add("FRL", pline.Handle)
@@ -125,7 +125,7 @@ Partial Friend Class MelneraForm
         pts(2) = BodySpecRow.Offset
         pts(3) = CLPt(1) - (Val(txtTBL.Text) - Val(txtMDDL.Text))
         pline = ThisDrawing1.ModelSpace.AddLightWeightPolyline(pts)
-        pline.color = 5
+        pline.color = ACAD_COLOR.acBlue
         pline.ConstantWidth = 0.711
         htWaterLines.Add("MDDL", pline.Handle)
 
@@ -135,7 +135,7 @@ Partial Friend Class MelneraForm
         pts(2) = BodySpecRow.Offset
         pts(3) = CLPt(1) - (Val(txtTBL.Text) - Val(txtTWL.Text))
         pline = ThisDrawing1.ModelSpace.AddLightWeightPolyline(pts)
-        pline.color = 5
+        pline.color = ACAD_COLOR.acBlue
         pline.ConstantWidth = 0.711
         htWaterLines.Add("TWL", pline.Handle)
 

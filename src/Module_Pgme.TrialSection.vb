@@ -116,7 +116,7 @@ Partial Module Module_Pgme
             End If
             LinPoly(r) = ThisDrawing1.ModelSpace.AddLightWeightPolyline(OrderedPtArray)
             LinPoly(r).Lineweight = ACAD_LWEIGHT.acLnWt053
-            LinPoly(r).color = 5
+            LinPoly(r).color = ACAD_COLOR.acBlue
         Next
 
         Poly0 = Nothing
@@ -287,7 +287,7 @@ Partial Module Module_Pgme
         Ptss(7) = LinPoly(2).Coordinate(1)(1)
         phreaticLine = ThisDrawing1.ModelSpace.AddLightWeightPolyline(Ptss)
         phreaticLine.Lineweight = ACAD_LWEIGHT.acLnWt053
-        phreaticLine.color = 5
+        phreaticLine.color = ACAD_COLOR.acBlue
         phreaticLine.ConstantWidth = 0.511
         Call DrawOrder(phreaticLine)
 
@@ -305,7 +305,7 @@ Partial Module Module_Pgme
         Ptss(7) = LinPoly(2).Coordinate(1)(1)
         drawdownLine = ThisDrawing1.ModelSpace.AddLightWeightPolyline(Ptss)
         drawdownLine.Lineweight = ACAD_LWEIGHT.acLnWt053
-        drawdownLine.color = 5
+        drawdownLine.color = ACAD_COLOR.acBlue
         drawdownLine.ConstantWidth = 0.711
         Call DrawOrder(drawdownLine)
 
