@@ -17,7 +17,7 @@ Public Class MAterial_Details
 
     Private Sub MaterialsDataGridView_RowLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         ' Writing on row leave carries that row's edits to the outline.
-        SetXdataa(Acpoly, materialRow.Name, materialRow.Density, materialRow.Cee, materialRow.Phi)
+        SetXData(Acpoly, materialRow.Name, materialRow.Density, materialRow.Cee, materialRow.Phi)
     End Sub
 
     ''' <summary>

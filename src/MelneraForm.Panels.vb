@@ -325,7 +325,7 @@ Partial Friend Class MelneraForm
             Acpoly.Lineweight = ACAD_LWEIGHT.acLnWt000
             Actxt.Lineweight = ACAD_LWEIGHT.acLnWt000
             ThisDrawing1.Application.Update()
-            SetXdataa(Acpoly, materialRow.Name, materialRow.Density, materialRow.Cee, materialRow.Phi)
+            SetXData(Acpoly, materialRow.Name, materialRow.Density, materialRow.Cee, materialRow.Phi)
         Catch ex As Exception
 
         End Try

@@ -129,17 +129,17 @@ Partial Module Module_Pgme
 
                         cursorText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
                         dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, cursorText.Handle, 2000, 3000, 35)
-                        SetXdataa(ent, "Body " & i, 2000, 3000, 35)
+                        SetXData(ent, "Body " & i, 2000, 3000, 35)
                     Else
                         cursorText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
                         dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, cursorText.Handle, 20, 30, 35)
-                        SetXdataa(ent, "Body " & i, 20, 30, 35)
+                        SetXData(ent, "Body " & i, 20, 30, 35)
                     End If
 
                 Else
                     ' If the stored xdata cannot be read as a name plus three values, the label
                     ' just added is removed, the body gets a new name and the default values, and
-                    ' SetXdataa overwrites its xdata.
+                    ' SetXData overwrites its xdata.
                     Try
                         Dim MaterialName As String = "UnnamedBody"
                         Try
@@ -158,11 +158,11 @@ Partial Module Module_Pgme
 
                             cursorText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
                             dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, cursorText.Handle, 2000, 3000, 35)
-                            SetXdataa(ent, "Body " & i, 2000, 3000, 35)
+                            SetXData(ent, "Body " & i, 2000, 3000, 35)
                         Else
                             cursorText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
                             dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, cursorText.Handle, 20, 30, 35)
-                            SetXdataa(ent, "Body " & i, 20, 30, 35)
+                            SetXData(ent, "Body " & i, 20, 30, 35)
                         End If
 
                     End Try
@@ -226,11 +226,11 @@ Partial Module Module_Pgme
 
                         cursorText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
                         dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, cursorText.Handle, 2000, 3000, 35)
-                        SetXdataa(ent, "Body " & i, 2000, 3000, 35)
+                        SetXData(ent, "Body " & i, 2000, 3000, 35)
                     Else
                         cursorText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
                         dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, cursorText.Handle, 20, 30, 35)
-                        SetXdataa(ent, "Body " & i, 20, 30, 35)
+                        SetXData(ent, "Body " & i, 20, 30, 35)
                     End If
 
                 End If
@@ -308,11 +308,11 @@ Partial Module Module_Pgme
                         ' Body Material Counter
                         cursorText = ThisDrawing1.ModelSpace.AddText("Additional Body " & i, center, 0.4)
                         dsMaterials.Materials.AddMaterialsRow("Additional Body " & i, ent.Handle, cursorText.Handle, 2000, 3000, 35)
-                        SetXdataa(ent, "Additional Body " & i, 2000, 3000, 35)
+                        SetXData(ent, "Additional Body " & i, 2000, 3000, 35)
                     Else
                         cursorText = ThisDrawing1.ModelSpace.AddText("Additional Body " & i, center, 0.4)
                         dsMaterials.Materials.AddMaterialsRow("Additional Body " & i, ent.Handle, cursorText.Handle, 20, 30, 35)
-                        SetXdataa(ent, "Additional Body " & i, 20, 30, 35)
+                        SetXData(ent, "Additional Body " & i, 20, 30, 35)
                     End If
 
                 End If

@@ -166,7 +166,7 @@ Partial Module Module_Pgme
             row.Cee = row.Cee * factor
             ' row.handle must resolve to a polyline in ThisDrawing1.
             l = ThisDrawing1.HandleToObject(row.handle)
-            SetXdataa(l, row.Name, row.Density, row.Cee, row.Phi)
+            SetXData(l, row.Name, row.Density, row.Cee, row.Phi)
         Next
     End Sub
     Sub CycleThru(ByRef x As Object)
@@ -401,7 +401,7 @@ Partial Module Module_Pgme
     ''' point carries density, Cee and phi in that order, and a 1000 string holds the material name.
     ''' The cycle reads cohesion as item 1 of that point, so the order of reals3 must not change.
     ''' </summary>
-    Sub SetXdataa(ByRef ENTRY As AcadEntity, ByVal MaterialName As String, ByVal Density As Double, ByVal Cee As Double, ByVal Phi As Double)
+    Sub SetXData(ByRef ENTRY As AcadEntity, ByVal MaterialName As String, ByVal Density As Double, ByVal Cee As Double, ByVal Phi As Double)
         DataType = New Short(2) {}
         Data = New Object(2) {}
 

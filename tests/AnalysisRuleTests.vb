@@ -38,7 +38,7 @@ Public Class AnalysisRuleTests
             NewDrawing()
             Dim zone As AcadLWPolyline = ModSpace1.AddLightWeightPolyline(New Double() {10, -30, 30, -30, 30, 10, 10, 10})
             zone.Closed = True
-            SetXdataa(zone, "Clay", 20, 30, 35)
+            SetXData(zone, "Clay", 20, 30, 35)
             Dim zones As Autodesk.AutoCAD.Interop.AcadSelectionSet = ThisDrawing1.SelectionSets.Add("zones")
             zones.AddItems(New AcadEntity() {zone})
             Dim arc As AcadArc = ModSpace1.AddArc(New Double() {0, 0, 0}, 20, c(0), c(1))
