@@ -97,7 +97,6 @@ Partial Friend Class MelneraForm
 
         dgvBodySpec.Enabled = True
         btnBodySpecNext.Enabled = True
-        Dim i As Integer = 0
 
         htWaterLines = New Hashtable
         ' Rows.Item(0) needs at least one section row. The first row's Offset is where the water

@@ -39,7 +39,6 @@ Partial Module Module_Pgme
                     If MelneraForm.rbDrawDownEQ.Checked = True Then
                         Dim Nar As Double = 0
                         Dim Nar1 As Double = 0
-                        Dim Nar2 As Double = 0
                         Dim Tar As Double = 0
 
                         If BuoyancyFull = True Then

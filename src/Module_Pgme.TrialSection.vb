@@ -10,12 +10,11 @@ Partial Module Module_Pgme
 
     'Clear AutoCAD screen for new drawing
     Public Sub ClearDrawing()
-        Dim lay, lay1 As AcadLayer
+        Dim lay1 As AcadLayer
         Dim SelectionSet1 As AcadSelectionSet
         Dim code() As Short
         Dim data() As Object
 
-        lay = Nothing
         SelectionSet1 = Nothing
 
         'Create the filter array

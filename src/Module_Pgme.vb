@@ -16,7 +16,6 @@ Partial Module Module_Pgme
     Public dsMaterials As Material = New Material
 
     Dim DataOutputFilePath As String
-    Dim FSOutputFilePath As String
 
     Public Rad1 As Double
     Public CLPt(2) As Double
@@ -33,8 +32,6 @@ Partial Module Module_Pgme
 
 
     Dim InitialRadius As Double
-
-    Dim CentreGY1 As Object
 
     Dim ARC11 As AcadArc
 
@@ -79,10 +76,8 @@ Partial Module Module_Pgme
 
     Dim reals3(2) As Double
     Dim CentroidPt1(2) As Double
-    Dim CentroidPt2(2) As Double
     Dim CentroidProjPt1(2) As Double
     Dim CentroidProjPt2(2) As Double
-    Dim Polygons1(0) As AcadEntity
 
     Dim SliceReg As Object
     Dim ARCReg As Object
@@ -106,21 +101,10 @@ Partial Module Module_Pgme
     Dim SurPt3 As Object
     Dim LocusPoint As AcadPoint
     Dim CentreToSlipSurface_Line As AcadLine
-    Dim piezoCheckLine As AcadLine
     Dim PiezoLine As AcadLWPolyline
     Dim MDDL_TWLLine As AcadLWPolyline
     Dim BuoyancyHalf As Boolean
     Dim BuoyancyFull As Boolean
-    Dim HatchObj As AcadHatch
-    Dim PatternName As String
-    Dim PatternType As Integer
-    Dim bAssociativity As Boolean
-
-    Dim col1 As AcadAcCmColor
-    Dim col2 As AcadAcCmColor
-
-
-    Dim PolyRegions1 As Object
 
     'Added variables on 02 May 2007
     Public txtInitialRadius As Object
@@ -223,9 +207,6 @@ Partial Module Module_Pgme
         SelSet.Select(AcSelect.acSelectionSetAll, , , FT, FD)
 
         Dim objClosedLWnPoly As AcadLWPolyline
-
-        Dim ClEndPoint As Boolean = False
-        Dim cntr As Boolean = False
 
         For Each objClosedLWnPoly In SelSet
 

@@ -43,15 +43,6 @@ Namespace Autodesk.AutoCAD.Interop.Common
         acMax = 3
     End Enum
 
-    ''' <summary>Declared by the program; never created.</summary>
-    Public Class AcadHatch
-        Inherits AcadEntity
-    End Class
-
-    ''' <summary>Declared by the program; never created.</summary>
-    Public Class AcadAcCmColor
-    End Class
-
     Public Class AcadObject
         Friend Doc As AcadDocument
         Friend Deleted As Boolean
