@@ -6,7 +6,7 @@ Partial Module Module_Pgme
 
     Public Sub DivideRegionInTwoParts(ByVal Flag As Boolean, ByVal LWN As AcadLWPolyline, ByRef Reg As AcadRegion, ByRef Reg1 As Object, ByRef Reg2 As Object)
         Dim startPt As Object
-        Dim Int As Object
+        Dim crossing As Object
         Dim P1() As Double, P2() As Double
         Dim k As Integer
         Dim a As Object
@@ -32,8 +32,8 @@ Partial Module Module_Pgme
                 ' An edge with either endpoint below the second vertex's Y is treated as lower;
                 ' all other edges go whole to part 2.
                 If startPt(1) < P2(1) Or endPt(1) < P2(1) Then
-                    Int = Line1.IntersectWith(a(k), AcExtendOption.acExtendNone)
-                    If UBound(Int) = -1 Then
+                    crossing = Line1.IntersectWith(a(k), AcExtendOption.acExtendNone)
+                    If UBound(crossing) = -1 Then
                         If Not Flag Then
                             ' Flag decides whether lower edges that are not crossed join part 1
                             ' when they start left of the cut (False) or right of it (True).
@@ -63,7 +63,7 @@ Partial Module Module_Pgme
                         ' The piece from the lower endpoint to the crossing always goes to part 1,
                         ' whichever end the edge starts at.
                         If startPt(1) < endPt(1) Then
-                            PInt(0) = Int(0) : PInt(1) = Int(1) : PInt(2) = Int(2)
+                            PInt(0) = crossing(0) : PInt(1) = crossing(1) : PInt(2) = crossing(2)
                             Line2 = ThisDrawing1.ModelSpace.AddLine(startPt, PInt)
                             ReDim Preserve LowerPart1(kk + 1)
                             LowerPart1(kk) = Line2
@@ -74,7 +74,7 @@ Partial Module Module_Pgme
                             kk2 = kk2 + 1
                             a(k).Delete()
                         Else
-                            PInt2(0) = Int(0) : PInt2(1) = Int(1) : PInt2(2) = Int(2)
+                            PInt2(0) = crossing(0) : PInt2(1) = crossing(1) : PInt2(2) = crossing(2)
                             Line2 = ThisDrawing1.ModelSpace.AddLine(PInt2, endPt)
                             ReDim Preserve LowerPart1(kk + 1)
                             LowerPart1(kk) = Line2

@@ -25,7 +25,7 @@ Partial Module Module_Pgme
         Dim FilterData(0) As Object
         Dim Content As String
         Dim regBodyTemp As AcadRegion
-        Dim cursorText As AcadText
+        Dim labelText As AcadText
 
 
         ' This repeats until an LWPolyline is picked. A cancelled or empty pick throws and also
@@ -127,12 +127,12 @@ Partial Module Module_Pgme
                     If MelneraForm.tsmKg.Checked = True Then
                         ' Body Material Counter
 
-                        cursorText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
-                        dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, cursorText.Handle, 2000, 3000, 35)
+                        labelText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
+                        dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, labelText.Handle, 2000, 3000, 35)
                         SetXData(ent, "Body " & i, 2000, 3000, 35)
                     Else
-                        cursorText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
-                        dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, cursorText.Handle, 20, 30, 35)
+                        labelText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
+                        dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, labelText.Handle, 20, 30, 35)
                         SetXData(ent, "Body " & i, 20, 30, 35)
                     End If
 
@@ -147,21 +147,21 @@ Partial Module Module_Pgme
                         Catch ex As Exception
 
                         End Try
-                        cursorText = ThisDrawing1.ModelSpace.AddText(MaterialName, center, 0.3)
+                        labelText = ThisDrawing1.ModelSpace.AddText(MaterialName, center, 0.3)
                         ' Set the handle of the text
-                        dsMaterials.Materials.AddMaterialsRow(MaterialName, ent.Handle, cursorText.Handle, xdataOut(1)(0), xdataOut(1)(1), xdataOut(1)(2))
+                        dsMaterials.Materials.AddMaterialsRow(MaterialName, ent.Handle, labelText.Handle, xdataOut(1)(0), xdataOut(1)(1), xdataOut(1)(2))
                     Catch exx As Exception
-                        cursorText.Delete()
+                        labelText.Delete()
                         i += 1
                         If MelneraForm.tsmKg.Checked = True Then
                             ' Body Material Counter
 
-                            cursorText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
-                            dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, cursorText.Handle, 2000, 3000, 35)
+                            labelText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
+                            dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, labelText.Handle, 2000, 3000, 35)
                             SetXData(ent, "Body " & i, 2000, 3000, 35)
                         Else
-                            cursorText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
-                            dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, cursorText.Handle, 20, 30, 35)
+                            labelText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
+                            dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, labelText.Handle, 20, 30, 35)
                             SetXData(ent, "Body " & i, 20, 30, 35)
                         End If
 
@@ -182,7 +182,7 @@ Partial Module Module_Pgme
         Dim FilterType(0) As Short
         Dim FilterData(0) As Object
         Dim regBodyTemp As AcadRegion
-        Dim cursorText As AcadText
+        Dim labelText As AcadText
 
         FilterType(0) = 0
         FilterData(0) = "LWPolyline"
@@ -224,12 +224,12 @@ Partial Module Module_Pgme
                     If MelneraForm.tsmKg.Checked = True Then
                         ' Body Material Counter
 
-                        cursorText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
-                        dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, cursorText.Handle, 2000, 3000, 35)
+                        labelText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
+                        dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, labelText.Handle, 2000, 3000, 35)
                         SetXData(ent, "Body " & i, 2000, 3000, 35)
                     Else
-                        cursorText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
-                        dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, cursorText.Handle, 20, 30, 35)
+                        labelText = ThisDrawing1.ModelSpace.AddText("Body " & i, center, 0.3)
+                        dsMaterials.Materials.AddMaterialsRow("Body " & i, ent.Handle, labelText.Handle, 20, 30, 35)
                         SetXData(ent, "Body " & i, 20, 30, 35)
                     End If
 
@@ -263,8 +263,8 @@ Partial Module Module_Pgme
         Dim FilterType(0) As Short
         Dim FilterData(0) As Object
         ThisDrawing1.Application.WindowState = AcWindowState.acMax
-        Dim regMaterials As AcadRegion
-        Dim cursorText As AcadText
+        Dim regBodyTemp As AcadRegion
+        Dim labelText As AcadText
 
         FilterType(0) = 0
         FilterData(0) = "LWPolyline"
@@ -295,23 +295,23 @@ Partial Module Module_Pgme
 
                 Dim center(2) As Double
                 Dim regionCentroid(1) As Double
-                ConvertPolylineToRegion(ent, regMaterials)
-                regionCentroid = regMaterials.Centroid
+                ConvertPolylineToRegion(ent, regBodyTemp)
+                regionCentroid = regBodyTemp.Centroid
                 center(0) = regionCentroid(0)
                 center(1) = regionCentroid(1)
                 center(2) = 0
-                regMaterials.Delete()
+                regBodyTemp.Delete()
 
                 If xtypeOut Is Nothing Then
                     i += 1
                     If MelneraForm.tsmKg.Checked = True Then
                         ' Body Material Counter
-                        cursorText = ThisDrawing1.ModelSpace.AddText("Additional Body " & i, center, 0.4)
-                        dsMaterials.Materials.AddMaterialsRow("Additional Body " & i, ent.Handle, cursorText.Handle, 2000, 3000, 35)
+                        labelText = ThisDrawing1.ModelSpace.AddText("Additional Body " & i, center, 0.4)
+                        dsMaterials.Materials.AddMaterialsRow("Additional Body " & i, ent.Handle, labelText.Handle, 2000, 3000, 35)
                         SetXData(ent, "Additional Body " & i, 2000, 3000, 35)
                     Else
-                        cursorText = ThisDrawing1.ModelSpace.AddText("Additional Body " & i, center, 0.4)
-                        dsMaterials.Materials.AddMaterialsRow("Additional Body " & i, ent.Handle, cursorText.Handle, 20, 30, 35)
+                        labelText = ThisDrawing1.ModelSpace.AddText("Additional Body " & i, center, 0.4)
+                        dsMaterials.Materials.AddMaterialsRow("Additional Body " & i, ent.Handle, labelText.Handle, 20, 30, 35)
                         SetXData(ent, "Additional Body " & i, 20, 30, 35)
                     End If
 

@@ -39,12 +39,12 @@ Partial Module Module_Pgme
         Li = ThisDrawing1.ModelSpace.AddLine(PT3, Pt4)
 
         Dim Lis() As AcadLine
-        Dim Lis1 As Object
+        Dim cutPoints As Object
 
-        Lis1 = Reg.IntersectWith(Li, AcExtendOption.acExtendNone)
+        cutPoints = Reg.IntersectWith(Li, AcExtendOption.acExtendNone)
         ' IntersectWith returns flat x,y,z triples, so fewer than six values means the cut meets
         ' the region fewer than twice.
-        If UBound(Lis1) < 5 Then LWPl.Delete() : Li.Delete() : Exit Sub
+        If UBound(cutPoints) < 5 Then LWPl.Delete() : Li.Delete() : Exit Sub
         Dim k As Integer
         Dim AA As Object
         Dim L As AcadLine
@@ -105,12 +105,12 @@ Partial Module Module_Pgme
         LWPl.Delete()
 
         ' startPt and endPt are reused as point arrays to build the chord between the two crossing points.
-        startPt(0) = Lis1(0)
-        startPt(1) = Lis1(1)
-        startPt(2) = Lis1(2)
-        endPt(0) = Lis1(3)
-        endPt(1) = Lis1(4)
-        endPt(2) = Lis1(5)
+        startPt(0) = cutPoints(0)
+        startPt(1) = cutPoints(1)
+        startPt(2) = cutPoints(2)
+        endPt(0) = cutPoints(3)
+        endPt(1) = cutPoints(4)
+        endPt(2) = cutPoints(5)
 
 
         L = ThisDrawing1.ModelSpace.AddLine(startPt, endPt)
