@@ -38,7 +38,6 @@ Partial Module Module_Pgme
                     Dim T As Double = 0
                     If MelneraForm.rbDrawDownEQ.Checked = True Then
                         Dim Nar As Double = 0
-                        Dim Nar1 As Double = 0
                         Dim Tar As Double = 0
 
                         If BuoyancyFull = True Then
@@ -46,12 +45,11 @@ Partial Module Module_Pgme
                             ' off the zone's own value. Area times that density gives the weight
                             ' per unit length of dam.
                             Nar = DamReg(0).Area * (xdataOut(1)(0) - waterDensity) * Math.Sin(Theta)
-                            Nar1 = 0
                             ' With earthquake load, a coefficient times the weight acts sideways.
                             ' The normal force loses k·W·sinθ and the driving force gains
                             ' k·W·cosθ. For example, W=100, θ=30°, k=0.1 gives T = 50 + 8.66 =
                             ' 58.66.
-                            Tar = (Nar + Nar1) * Math.Tan(xdataOut(1)(2) / 180 * PI) * EQcoefft
+                            Tar = Nar * Math.Tan(xdataOut(1)(2) / 180 * PI) * EQcoefft
                             Dim CosAr = DamReg(0).Area * (xdataOut(1)(0) - waterDensity) * Math.Cos(Theta)
                             U = (CosAr * Math.Tan(xdataOut(1)(2) / 180 * PI)) - Tar
                             ENN = ENN + U
@@ -64,8 +62,7 @@ Partial Module Module_Pgme
                         Else
                             If BuoyancyFull = False Then
                                 Nar = DamReg(0).Area * xdataOut(1)(0) * Math.Sin(Theta)
-                                Nar1 = 0
-                                Tar = (Nar + Nar1) * Math.Tan(xdataOut(1)(2) / 180 * PI) * EQcoefft
+                                Tar = Nar * Math.Tan(xdataOut(1)(2) / 180 * PI) * EQcoefft
                                 Dim CosAr = DamReg(0).Area * xdataOut(1)(0) * Math.Cos(Theta)
                                 U = (CosAr * Math.Tan(xdataOut(1)(2) / 180 * PI)) - Tar
                                 ENN = ENN + U
@@ -81,11 +78,9 @@ Partial Module Module_Pgme
                         PrintLine(1, sliceNr, TAB(), Math.Round(DamReg(0).Area, 2), TAB(), Math.Round(Theta * 180 / PI, 2), TAB(), xdataOut(1)(0), TAB(), Math.Round(U, 0), TAB(), Math.Round(T, 0), TAB(), xdataOut(1)(2), TAB(), xdataOut(0))
                     Else
                         Dim Nar As Double = 0
-                        Dim Nar1 As Double = 0
 
                         If BuoyancyFull = True Then
                             Nar = DamReg(0).Area * (xdataOut(1)(0) - waterDensity) * Math.Cos(Theta)
-                            Nar1 = 0
                             U = Nar * Math.Tan(xdataOut(1)(2) / 180 * PI)
                             ENN = ENN + U
                             Dim Sinar As Double
@@ -95,7 +90,6 @@ Partial Module Module_Pgme
                         Else
                             If BuoyancyFull = False Then
                                 Nar = DamReg(0).Area * xdataOut(1)(0) * Math.Cos(Theta)
-                                Nar1 = 0
                                 U = Nar * Math.Tan(xdataOut(1)(2) / 180 * PI)
                                 ENN = ENN + U
                                 Dim Sinar As Double
