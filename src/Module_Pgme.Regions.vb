@@ -104,7 +104,8 @@ Partial Module Module_Pgme
         SelectEntities_Multiple(LWPl, SelSet2, "SELSET", 6, "Line")
         LWPl.Delete()
 
-        ' startPt and endPt are reused as point arrays to build the chord between the two crossing points.
+        ' startPt and endPt are reused as point arrays to build the chord between the two crossing
+        ' points.
         startPt(0) = cutPoints(0)
         startPt(1) = cutPoints(1)
         startPt(2) = cutPoints(2)
